@@ -126,7 +126,7 @@ Public Class frmDistribuciones
         txtSalida.Text = ""
 
         Select Case enuTipo
-            Case clsCalculosEstadisticos.enuTiposDistribucion.Binomial
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gBinomial
                 ' Binomial has a single mode coded 00, while the other distributions start at 01.
                 ' subAjustaFuncionBinomial ignores its argument.
                 cboModoCalculo.Items.Add("[00] Cálculo acumulado")
@@ -135,33 +135,33 @@ Public Class frmDistribuciones
                 ' the same result when run twice.
                 cboModoCalculo.SelectedIndex = 0
                 subAjustaFuncionBinomial(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case clsCalculosEstadisticos.enuTiposDistribucion.Normal
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gNormal
                 cboModoCalculo.Items.Add("[01] Cálculo de P a partir de x, m y s")
                 cboModoCalculo.Items.Add("[02] Cálculo de x a partir de P, m y s")
                 cboModoCalculo.Items.Add("[03] Cálculo de m a partir de P, x y s")
                 cboModoCalculo.Items.Add("[04] Cálculo de s a partir de P, x y m")
                 cboModoCalculo.SelectedIndex = 0
                 subAjustaFuncionNormal(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case clsCalculosEstadisticos.enuTiposDistribucion.Poisson
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gPoisson
                 cboModoCalculo.Items.Add("[01] Cálculo de P a partir de m y r")
                 cboModoCalculo.Items.Add("[02] Cálculo de r a partir de P y m")
                 cboModoCalculo.Items.Add("[03] Cálculo de m a partir de P y r")
                 cboModoCalculo.SelectedIndex = 0
                 subAjustaFuncionPoisson(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case clsCalculosEstadisticos.enuTiposDistribucion.tStudent
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gtStudent
                 cboModoCalculo.Items.Add("[01] Cálculo de P a partir de n y x")
                 cboModoCalculo.Items.Add("[02] Cálculo de x a partir de P y n")
                 cboModoCalculo.Items.Add("[03] Cálculo de n a partir de P y x")
                 cboModoCalculo.SelectedIndex = 0
                 subAjustaFunciontStudent(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case clsCalculosEstadisticos.enuTiposDistribucion.FSnedecor
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gFSnedecor
                 cboModoCalculo.Items.Add("[01] Cálculo de P a partir de x, m y n")
                 cboModoCalculo.Items.Add("[02] Cálculo de x a partir de P, m y n")
                 cboModoCalculo.Items.Add("[03] Cálculo de m a partir de P, n y x")
                 cboModoCalculo.Items.Add("[04] Cálculo de n a partir de P, m y x")
                 cboModoCalculo.SelectedIndex = 0
                 subAjustaFuncionFSnedecor(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case clsCalculosEstadisticos.enuTiposDistribucion.JiPearson
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gJiPearson
                 cboModoCalculo.Items.Add("[01] Cálculo de P a partir de x y n")
                 cboModoCalculo.Items.Add("[02] Cálculo de x a partir de P y n")
                 cboModoCalculo.Items.Add("[03] Cálculo de n a partir de P y x")
@@ -492,32 +492,32 @@ Public Class frmDistribuciones
         End Try 'Try
 
         Select Case enuTipo
-            Case clsCalculosEstadisticos.enuTiposDistribucion.Binomial
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gBinomial
                 strTitulo = "Cálculo de la distribución Binomial"
                 If Not (clsError.proHayErrores) Then
                     subCalculaFuncionBinomial(CInt(cboModoCalculo.Text.Substring(1, 2)), clsError)
                 End If 'If Not(clsError.proHayErrores)
-            Case clsCalculosEstadisticos.enuTiposDistribucion.Normal
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gNormal
                 strTitulo = "Cálculo de la distribución Normal"
                 If Not (clsError.proHayErrores) Then
                     subCalculaFuncionNormal(CInt(cboModoCalculo.Text.Substring(1, 2)), clsError)
                 End If 'If Not(clsError.proHayErrores)
-            Case clsCalculosEstadisticos.enuTiposDistribucion.Poisson
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gPoisson
                 strTitulo = "Cálculo de la distribución Poisson"
                 If Not (clsError.proHayErrores) Then
                     subCalculaFuncionPoisson(CInt(cboModoCalculo.Text.Substring(1, 2)), clsError)
                 End If 'If Not(clsError.proHayErrores)
-            Case clsCalculosEstadisticos.enuTiposDistribucion.tStudent
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gtStudent
                 strTitulo = "Cálculo de la distribución t Student"
                 If Not (clsError.proHayErrores) Then
                     subCalculaFunciontStudent(CInt(cboModoCalculo.Text.Substring(1, 2)), clsError)
                 End If 'If Not(clsError.proHayErrores)
-            Case clsCalculosEstadisticos.enuTiposDistribucion.FSnedecor
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gFSnedecor
                 strTitulo = "Cálculo de la distribución F Snedecor"
                 If Not (clsError.proHayErrores) Then
                     subCalculaFuncionFSnedecor(CInt(cboModoCalculo.Text.Substring(1, 2)), clsError)
                 End If 'If Not(clsError.proHayErrores)
-            Case clsCalculosEstadisticos.enuTiposDistribucion.JiPearson
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gJiPearson
                 strTitulo = "Cálculo de la distribución Ji² Pearson"
                 If Not (clsError.proHayErrores) Then
                     subCalculaFuncionJiPearson(CInt(cboModoCalculo.Text.Substring(1, 2)), clsError)

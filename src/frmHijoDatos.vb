@@ -111,8 +111,8 @@ Public Class frmHijoDatos
             ' not by the dialog's filter index. This is why the extension constants must stay
             ' upper case. A name with neither extension is not written.
             If dlgGrabaFormulario.FileName.ToUpper.IndexOf(CONST_EXTENSION_frmHijoDatos_VTS) <> -1 Then
-                proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf("\"))
-                proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf("\") + 1)
+                proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
+                proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 ' With "C:\Datos\serie.vts" the location becomes "C:\Datos" and the name "serie".
                 ' The last four characters, the dot and the extension, are dropped.
                 proNombreFichero = proNombreFichero.Substring(0, proNombreFichero.Length - 4)
@@ -126,8 +126,8 @@ Public Class frmHijoDatos
                 End Try
             End If
             If dlgGrabaFormulario.FileName.ToUpper.IndexOf(CONST_EXTENSION_frmHijoDatos_XLS) <> -1 Then
-                proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf("\"))
-                proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf("\") + 1)
+                proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
+                proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 proNombreFichero = proNombreFichero.Substring(0, proNombreFichero.Length - 4)
                 _intTipoFichero = enuTipoFichero.gXLS97
                 Me.Text = proNombreFichero

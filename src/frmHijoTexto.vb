@@ -51,8 +51,8 @@ Public Class frmHijoTexto
             If Not dlgGrabaFormulario.FileName.ToUpper.IndexOf(CONST_EXTENSION_frmHijoTexto) = -1 Then
                 ' Example: "C:\Docs\nota.txt" gives the folder "C:\Docs" and then the name "nota",
                 ' after dropping the four characters of the extension.
-                proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf("\"))
-                proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf("\") + 1)
+                proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
+                proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 proNombreFichero = proNombreFichero.Substring(0, proNombreFichero.Length - 4)
                 Me.Text = proNombreFichero
                 rtfTexto.SaveFile(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto, RichTextBoxStreamType.PlainText)
@@ -104,7 +104,7 @@ Public Class frmHijoTexto
         ' One search window is shared by every text child and created on first use. Passing Me
         ' makes it act on this child.
         If gfrmBusquedaReemplazosTexto Is Nothing Then gfrmBusquedaReemplazosTexto = New frmBusquedaHijoTexto
-        gfrmBusquedaReemplazosTexto.subAbreVentanaBusquedaReemplazo(V15_LibClasesVB.enuInvocaBusqueda.Busqueda, Me)
+        gfrmBusquedaReemplazosTexto.subAbreVentanaBusquedaReemplazo(V15_LibClasesVB.enuInvocaBusqueda.Busca, Me)
     End Sub
 
     Private Sub mnuSiguiente_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSiguiente.Click
@@ -115,7 +115,7 @@ Public Class frmHijoTexto
 
     Private Sub mnuReemplazar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReemplazar.Click
         If gfrmBusquedaReemplazosTexto Is Nothing Then gfrmBusquedaReemplazosTexto = New frmBusquedaHijoTexto
-        gfrmBusquedaReemplazosTexto.subAbreVentanaBusquedaReemplazo(V15_LibClasesVB.enuInvocaBusqueda.Sustitucion, Me)
+        gfrmBusquedaReemplazosTexto.subAbreVentanaBusquedaReemplazo(V15_LibClasesVB.enuInvocaBusqueda.Reemplaza, Me)
     End Sub
 
 #End Region
@@ -210,6 +210,10 @@ Public Class frmHijoTexto
 #End Region
 
 #Region "BarraHerramientas"
+    Private Enum enuBotones
+        cmdImpr
+    End Enum
+
     Private Sub tlbBarraHerramientas_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles tsBarraHerramientas.ItemClicked
         Dim intButton As Integer
         intButton = tsBarraHerramientas.Items.IndexOf(e.ClickedItem)

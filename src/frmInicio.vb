@@ -116,7 +116,7 @@ Public Class frmInicio
         PlataForma005.Text = CONST_PLATAFORMA005
 
         ' Pic
-        picLogotipo.Image = New System.Drawing.Bitmap(gclsImagenes.proDirectorio + "\PIC0001.jpg")
+        picLogotipo.Image = New System.Drawing.Bitmap(File.OpenRead(gclsImagenes.proDirectorio + "\PIC0001.jpg"))
 
         ' No sacamos la entrada de la plataforma
         gblnSalidaAplicacion = False

@@ -124,7 +124,7 @@ Public Class frmMDIPrincipal
 
             ' A bare name is resolved against gstrDirectorioInicial, e.g. "muestra.txt" becomes
             ' gstrDirectorioInicial & "\muestra.txt".
-            If strApertura.LastIndexOf("\") = -1 Then
+            If strApertura.LastIndexOf(IO.Path.DirectorySeparatorChar) = -1 Then
                 strApertura = gstrDirectorioInicial & "\" & strApertura
             End If
             ' A command-line path that does not exist is ignored without any message.
@@ -210,7 +210,7 @@ Public Class frmMDIPrincipal
 
         If gfrmNuevosDocumentos.ShowDialog = Windows.Forms.DialogResult.OK Then
             Select Case gfrmNuevosDocumentos.proTipoDocumento
-                Case enuTipoDocumentoPlantilla.plTrazaTexto
+                Case enuTipoDocumentoPlantilla.gDocumentoTexto
                     If Not blnEncuentraFicheroBase(gfrmNuevosDocumentos.proNombreArchivo) Then
                         frmHijoTexto = New frmHijoTexto(gfrmNuevosDocumentos.proNombreArchivo, gfrmNuevosDocumentos.proUbicacion, False, clsError)
                         If Not clsError.proHayErrores Then
@@ -222,7 +222,7 @@ Public Class frmMDIPrincipal
                         Call clsError.subAnadeMensaje("El archivo ya está abierto")
                     End If
 
-                Case enuTipoDocumentoPlantilla.plParamModificables
+                Case enuTipoDocumentoPlantilla.gDocumentoDatos
                     If Not blnEncuentraFicheroBase(gfrmNuevosDocumentos.proNombreArchivo) Then
                         frmHijoDatos = New frmHijoDatos(gfrmNuevosDocumentos.proNombreArchivo, gfrmNuevosDocumentos.proUbicacion,
                                                         12, False, clsError)
@@ -235,7 +235,7 @@ Public Class frmMDIPrincipal
                         Call clsError.subAnadeMensaje("El archivo ya está abierto")
                     End If
 
-                Case enuTipoDocumentoPlantilla.plGeneticaDrift
+                Case enuTipoDocumentoPlantilla.gDocumentoGeneticaDrift
                     ' Drift simulations skip the duplicate check, so several can be open at once.
                     frmHijoGeneticaDrift = New frmHijoGeneticaDrift(clsError)
                     If Not clsError.proHayErrores Then
@@ -281,10 +281,10 @@ Public Class frmMDIPrincipal
 
         'Trazas de texto
         If strFichero.ToUpper.IndexOf(".TXT") <> -1 Then
-            ' The path must contain a backslash, or LastIndexOf returns -1 and Substring throws.
+            ' The path must contain a directory separator, or LastIndexOf returns -1 and Substring throws.
             ' E.g. "C:\datos\muestra.txt" gives folder "C:\datos" and base name "muestra".
-            strDirectorioBase = strFichero.Substring(0, strFichero.LastIndexOf("\"))
-            strNombreFicheroBase = strFichero.Substring(strFichero.LastIndexOf("\") + 1)
+            strDirectorioBase = strFichero.Substring(0, strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar))
+            strNombreFicheroBase = strFichero.Substring(strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
             ' This drops the last four characters, so it assumes a dot plus a three-letter
             ' extension.
             strNombreFicheroBase = strNombreFicheroBase.Substring(0, strNombreFicheroBase.Length - 4)
@@ -303,7 +303,7 @@ Public Class frmMDIPrincipal
 
         'Visiostas o Variable|Valor
         If strFichero.ToUpper.IndexOf(".VTS") <> -1 Or strFichero.ToUpper.IndexOf(".XLS") <> -1 Then
-            strDirectorioBase = strFichero.Substring(0, strFichero.LastIndexOf("\"))
+            strDirectorioBase = strFichero.Substring(0, strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar))
             ' The type comes from the last four characters. If ".VTS" or ".XLS" appears only
             ' inside the path, intTipoEjecucion stays 0.
             strExtensionTipo = strFichero.Substring(strFichero.Length - 4, 4).ToUpper
@@ -313,7 +313,7 @@ Public Class frmMDIPrincipal
                 intTipoEjecucion = 11
             End If
 
-            strNombreFicheroBase = strFichero.Substring(strFichero.LastIndexOf("\") + 1)
+            strNombreFicheroBase = strFichero.Substring(strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
             strNombreFicheroBase = strNombreFicheroBase.Substring(0, strNombreFicheroBase.Length - 4)
 
 
@@ -332,8 +332,8 @@ Public Class frmMDIPrincipal
 
         'Gráficos estáticos generados por el toolbox
         If strFichero.ToUpper.IndexOf(".GRP") <> -1 Then
-            strDirectorioBase = strFichero.Substring(0, strFichero.LastIndexOf("\"))
-            strNombreFicheroBase = strFichero.Substring(strFichero.LastIndexOf("\") + 1)
+            strDirectorioBase = strFichero.Substring(0, strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar))
+            strNombreFicheroBase = strFichero.Substring(strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
             strNombreFicheroBase = strNombreFicheroBase.Substring(0, strNombreFicheroBase.Length - 4)
 
             If Not blnEncuentraFicheroBase(strNombreFicheroBase) Then
@@ -395,6 +395,28 @@ Public Class frmMDIPrincipal
         Catch e As Exception
             clsError.subAnadeMensaje(e)
             clsError.subAnadeMensaje("Se colocarán los valores por defecto de configuración")
+        End Try
+    End Sub
+
+    Public Sub subGuardaConfiguracion()
+        ' Se guarda la marca siempre, y el resto de claves sólo si está marcada
+        Dim strFicheroIni As String = gstrDirectorioDatos & "\" & "V4.0-Genetica.ini"
+
+        Try
+            subEscribeParametroFicheroINI("General", "Guarda Configuración", mnuArcGuardaConfiguracion.Checked.ToString, strFicheroIni)
+            If Not mnuArcGuardaConfiguracion.Checked Then
+                Exit Sub
+            End If
+
+            subEscribeParametroFicheroINI("General", "versión", "Versión 1.0", strFicheroIni)
+            subEscribeParametroFicheroINI("General", "Nivel Log", CInt(_enuConfiguracionNivelLog).ToString, strFicheroIni)
+            subEscribeParametroFicheroINI("General", "Apertura Automática Activa", mnuArcAperturaAutomatica.Checked.ToString, strFicheroIni)
+            subEscribeParametroFicheroINI("General", "Apertura Automática Fichero", _strAperturaAutomaticaFichero, strFicheroIni)
+            subEscribeParametroFicheroINI("General", "Apertura Automática Maximiza", _blnAperturaAutomaticaMaximiza.ToString, strFicheroIni)
+
+        Catch e As Exception
+            Dim frmError As New frmError
+            Call frmError.enuMuestraError(CONST_ERR_3, e)
         End Try
     End Sub
 
@@ -514,7 +536,7 @@ Public Class frmMDIPrincipal
     End Sub
 
     Private Sub mnuAyuAcercaDe_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuAyuAcercaDe.Click
-        Dim frmAcercaDe As New frmAcercaDe
+        Dim frmAcercaDe As New frmAutores
         frmAcercaDe.ShowDialog()
         frmAcercaDe = Nothing
     End Sub

@@ -57,7 +57,7 @@ Public Class frmResultadosEstadisticos
         ' There is no Case Else. An unlisted type keeps the defaults set above, gets no title from
         ' here and keeps the base size.
         Select Case _enuTipo
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eParamEstBasic
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gParametrosEstadisticosBasicos
                 ' The window counter is added straight after the title with no space. For example,
                 ' counter 3 gives "Parámetros Estadísticos Básicos03". The "00" format is a
                 ' minimum width, so 100 shows as "100".
@@ -81,7 +81,7 @@ Public Class frmResultadosEstadisticos
                 ' Sizes are in pixels. With a fixed border, the user cannot change them.
                 Me.Height = 320
                 Me.Width = 415
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eHistogramas
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gHistogramas
                 Me.Text = "Histogramas" & gintContadorVentana.ToString("00")
                 Me.AxF1Book.Sheet = 1
                 Me.AxF1Book.ShowRowHeading = False
@@ -99,7 +99,7 @@ Public Class frmResultadosEstadisticos
                 Me.AxF1Book.ShowVScrollBar = TTF160.F1ShowOffOnAutoConstants.F1On
                 Me.Height = 310
                 Me.Width = 570
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eRLS
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gRegresionLinealSimple
                 Me.Text = "Regresión Lineal Simple" & gintContadorVentana.ToString("00")
                 Me.AxF1Book.Sheet = 1
                 Me.AxF1Book.ShowRowHeading = False
@@ -115,7 +115,7 @@ Public Class frmResultadosEstadisticos
                 Me.AxF1Book.ShowVScrollBar = TTF160.F1ShowOffOnAutoConstants.F1Off
                 Me.Height = 300
                 Me.Width = 680
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eDiagramaCuanCua
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gDiagramaCuantil
                 Me.Text = "Diagrama Cuantil-Cuantil" & gintContadorVentana.ToString("00")
                 Me.AxF1Book.Sheet = 1
                 Me.AxF1Book.ShowRowHeading = False
@@ -131,7 +131,7 @@ Public Class frmResultadosEstadisticos
                 Me.AxF1Book.ShowVScrollBar = TTF160.F1ShowOffOnAutoConstants.F1Off
                 Me.Height = 200
                 Me.Width = 680
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eContGrubbs
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gContrasteGrubbs
                 Me.Text = "Contraste de Grubbs" & gintContadorVentana.ToString("00")
                 Me.AxF1Book.Sheet = 1
                 Me.AxF1Book.ShowRowHeading = False
@@ -147,7 +147,7 @@ Public Class frmResultadosEstadisticos
                 Me.AxF1Book.ShowVScrollBar = TTF160.F1ShowOffOnAutoConstants.F1Off
                 Me.Height = 280
                 Me.Width = 415
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eContUnaMed
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gContrasteMedia
                 Me.Text = "Contraste sobre la media" & gintContadorVentana.ToString("00")
                 Me.AxF1Book.Sheet = 1
                 Me.AxF1Book.ShowRowHeading = False
@@ -163,7 +163,7 @@ Public Class frmResultadosEstadisticos
                 Me.AxF1Book.ShowVScrollBar = TTF160.F1ShowOffOnAutoConstants.F1Off
                 Me.Height = 280
                 Me.Width = 435
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eContEntreDosMed
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gContrasteDiferenciaMedias
                 Me.Text = "Contraste sobre la diferencia de las medias" & gintContadorVentana.ToString("00")
                 Me.AxF1Book.Sheet = 1
                 Me.AxF1Book.ShowRowHeading = False
@@ -179,7 +179,7 @@ Public Class frmResultadosEstadisticos
                 Me.AxF1Book.ShowVScrollBar = TTF160.F1ShowOffOnAutoConstants.F1Off
                 Me.Height = 300
                 Me.Width = 480
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eContVarianzas
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gContrasteCocienteVarianzas
                 Me.Text = "Contraste sobre el cociente de varianzas" & gintContadorVentana.ToString("00")
                 Me.AxF1Book.Sheet = 1
                 Me.AxF1Book.ShowRowHeading = False
@@ -195,7 +195,7 @@ Public Class frmResultadosEstadisticos
                 Me.AxF1Book.ShowVScrollBar = TTF160.F1ShowOffOnAutoConstants.F1Off
                 Me.Height = 300
                 Me.Width = 480
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eDUnif
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gDisenoUnifactorial
                 Me.Text = "Diseño unifactorial" & gintContadorVentana.ToString("00")
                 Me.AxF1Book.Sheet = 1
                 Me.AxF1Book.ShowRowHeading = False
@@ -218,7 +218,7 @@ Public Class frmResultadosEstadisticos
                 Me.MinimizeBox = True
                 Me.FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable
                 Me.StartPosition = FormStartPosition.CenterParent
-            Case clsCalculosEstadisticos.enuResultadosEstadisticos.eDBifactorialSR
+            Case clsCalculosEstadisticos.enuResultadosEstadisticos.gDisenoBifactorialSinReplicas
                 Me.Text = "Diseño bifactorial completo sin réplicas" & gintContadorVentana.ToString("00")
                 Me.AxF1Book.Sheet = 1
                 Me.AxF1Book.ShowRowHeading = False

@@ -111,7 +111,11 @@ Public Module modDeclaracionesPlataforma
 #End Region
 
 #Region "Enumeraciones"
-
+    'Tipos de fichero de la hoja de cálculo
+    Public Enum enuTipoFichero
+        gXLS97 = 11
+        gF1Book = 12
+    End Enum
 #End Region
 
 #Region "Estructuras"
@@ -143,7 +147,9 @@ Public Module modDeclaracionesPlataforma
     '***************************************************************************************************
 
 #Region "Arranque"
-
+    Public Sub Main()
+        Application.Run(New frmInicio)
+    End Sub
 #End Region
 
     '***************************************************************************************************
