@@ -27,8 +27,8 @@ Public Class frmDirectorioFija
 
         ' Drive nodes already end in "\", so FullPath doubles the separator after the drive: "C:\"
         ' + "\" + "Datos" gives "C:\\Datos", which the Replace turns into "C:\Datos".
-        subMuestraDirectorios(e.Node.FullPath.ToString.Replace("\\", "\"), e.Node)
-        cboUbicacion.Text = e.Node.FullPath.ToString.Replace("\\", "\")
+        subMuestraDirectorios(e.Node.FullPath.ToString.Replace(Path.DirectorySeparatorChar & Path.DirectorySeparatorChar, Path.DirectorySeparatorChar), e.Node)
+        cboUbicacion.Text = e.Node.FullPath.ToString.Replace(Path.DirectorySeparatorChar & Path.DirectorySeparatorChar, Path.DirectorySeparatorChar)
 
     End Sub
 
@@ -45,6 +45,7 @@ Public Class frmDirectorioFija
         treSubdirectorios.ImageList = gclsImagenes.proListaImagenes16
 
         treSubdirectorios.SelectedImageIndex = 35
+        treSubdirectorios.PathSeparator = Path.DirectorySeparatorChar
 
     End Sub
     Private Sub subMuestraDirectorios(ByVal strDirectorioBusqueda As String, ByRef tnNodoActual As TreeNode)
@@ -72,10 +73,10 @@ Public Class frmDirectorioFija
     End Sub
     Private Function strNombreSubDirectorio(ByVal strSubDirectorio As String) As String
 
-        If (strSubDirectorio.LastIndexOf("\") <> 0) Then
+        If (strSubDirectorio.LastIndexOf(Path.DirectorySeparatorChar) <> -1) Then
             ' Takes the text after the last backslash, so "C:\Datos\Plantillas" gives
             ' "Plantillas".
-            strNombreSubDirectorio = strSubDirectorio.Substring(strSubDirectorio.LastIndexOf("\"), strSubDirectorio.Length - strSubDirectorio.LastIndexOf("\"))
+            strNombreSubDirectorio = strSubDirectorio.Substring(strSubDirectorio.LastIndexOf(Path.DirectorySeparatorChar), strSubDirectorio.Length - strSubDirectorio.LastIndexOf(Path.DirectorySeparatorChar))
             strNombreSubDirectorio = strNombreSubDirectorio.Substring(1)
         Else
             strNombreSubDirectorio = strSubDirectorio
@@ -93,7 +94,7 @@ Public Class frmDirectorioFija
         Dim arrstrUnidades As String() = System.IO.Directory.GetLogicalDrives()
         Dim i As Integer
         Dim intIndiceSubnivel As Integer
-        Dim carNivelesSeparador() As Char = {Chr(92)}
+        Dim carNivelesSeparador() As Char = {Path.DirectorySeparatorChar}
         Dim arrstrNivelesDirectorio As String()
         Dim intIndiceNivel As Integer
         Dim intIndiceNodoColeccion As Integer
@@ -115,9 +116,9 @@ Public Class frmDirectorioFija
         intIndiceNivel = 0
 
         For intIndiceNodoColeccion = 0 To treSubdirectorios.GetNodeCount(False) - 1
-            If ((arrstrNivelesDirectorio(intIndiceNivel) & "\").ToUpper = treSubdirectorios.Nodes(intIndiceNodoColeccion).Text.ToUpper) Then
+            If ((arrstrNivelesDirectorio(intIndiceNivel) & Path.DirectorySeparatorChar).ToUpper = treSubdirectorios.Nodes(intIndiceNodoColeccion).Text.ToUpper) Then
 
-                subMuestraDirectorios((arrstrNivelesDirectorio(intIndiceNivel) & "\").ToUpper, treSubdirectorios.Nodes(intIndiceNodoColeccion))
+                subMuestraDirectorios((arrstrNivelesDirectorio(intIndiceNivel) & Path.DirectorySeparatorChar).ToUpper, treSubdirectorios.Nodes(intIndiceNodoColeccion))
 
                 treSubdirectorios.Nodes(intIndiceNodoColeccion).Expand()
 
@@ -131,7 +132,7 @@ Public Class frmDirectorioFija
                     ' Joins the levels up to the current one, so level 1 gives "C:\Datos\" before
                     ' the trailing backslash is removed.
                     For intIndiceSubnivel = 0 To intIndiceNivel
-                        strSubnivel = strSubnivel & arrstrNivelesDirectorio(intIndiceSubnivel) & "\"
+                        strSubnivel = strSubnivel & arrstrNivelesDirectorio(intIndiceSubnivel) & Path.DirectorySeparatorChar
                     Next
 
                     strSubnivel = strSubnivel.Substring(0, strSubnivel.Length - 1)

@@ -1348,7 +1348,7 @@ Public Class frmHijoDatos
         End If
     End Sub
 
-    Private Sub frmHijoDatos_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub frmHijoDatos_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
         If _blnCierraVentana = False Then
             ' Adding the toolbar to the panel removes it from this form, because a control has
             ' only one parent. It is placed to the right of the panel's first control, whose width
@@ -1363,7 +1363,7 @@ Public Class frmHijoDatos
         End If
     End Sub
 
-    Private Sub frmHijoDatos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
+    Private Sub frmHijoDatos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
         ' The toolbar is hidden rather than removed, so the next Enter only has to make it visible
         ' again.
         If CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(Me.tsBarraHerramientas) <> -1 Then

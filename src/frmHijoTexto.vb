@@ -337,7 +337,7 @@ Public Class frmHijoTexto
 
     End Sub
 
-    Private Sub frmHijoTexto_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub frmHijoTexto_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
 
         If Not _blnCierraVentana Then
 
@@ -364,7 +364,7 @@ Public Class frmHijoTexto
     ''' <summary>
     ''' Hide, not remove, so the other child's toolbar is the only one showing.
     ''' </summary>
-    Private Sub frmHijoTexto_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
+    Private Sub frmHijoTexto_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
         If Not CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(tsBarraHerramientas) = -1 Then _
             CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.Item _
             (CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(tsBarraHerramientas)). _

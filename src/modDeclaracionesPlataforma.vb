@@ -148,6 +148,7 @@ Public Module modDeclaracionesPlataforma
 
 #Region "Arranque"
     Public Sub Main()
+        Application.EnableVisualStyles()
         Application.Run(New frmInicio)
     End Sub
 #End Region
