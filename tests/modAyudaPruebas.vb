@@ -3,11 +3,26 @@ Imports V15_LibClasesVB
 
 Public Module modAyudaPruebas
     Private _frmPrincipal As frmMDIPrincipal
+    Private _lstContestaciones As New List(Of Timer)
+    Private WithEvents _tmrGuardaErrores As New Timer With {.Interval = 50}
+    ''' <summary>
+    ''' Textos de los frmError que han aparecido; se cierran solos para que ninguno bloquee.
+    ''' </summary>
+    Public lstErroresMostrados As New List(Of String)
+
+    Private Sub _tmrGuardaErrores_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _tmrGuardaErrores.Tick
+        Dim frmMostrado As frmError = fntFormularioAbierto(Of frmError)()
+        If frmMostrado IsNot Nothing AndAlso frmMostrado.Visible Then
+            lstErroresMostrados.Add(frmMostrado.Controls.OfType(Of TextBox).First.Text)
+            frmMostrado.Close()
+        End If
+    End Sub
 
     ''' <summary>
     ''' Arranca frmInicio y espera a que su timer abra la ventana principal.
     ''' </summary>
     Public Function frmArrancaPrincipal() As frmMDIPrincipal
+        _tmrGuardaErrores.Start()
         If _frmPrincipal Is Nothing OrElse _frmPrincipal.IsDisposed Then
             Dim frmSplash As New frmInicio
             frmSplash.Show()
@@ -40,7 +55,16 @@ Public Module modAyudaPruebas
                                            subAccion(frmDialogo)
                                        End If
                                    End Sub
+        _lstContestaciones.Add(tmrEspera)
         tmrEspera.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Anula las contestaciones que ningún diálogo ha consumido.
+    ''' </summary>
+    Public Sub subCancelaContestaciones()
+        _lstContestaciones.ForEach(Sub(tmr) tmr.Stop())
+        _lstContestaciones.Clear()
     End Sub
 
     ''' <summary>
