@@ -119,7 +119,7 @@ Public Class frmHijoDatos
                 _intTipoFichero = enuTipoFichero.gF1Book
                 Me.Text = proNombreFichero
                 Try
-                    AxF1Book.Write(proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_VTS, _intTipoFichero)
+                    AxF1Book.Write(proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_VTS.ToLower, _intTipoFichero)
                 Catch exError As Exception
                     udtError = New frmError
                     udtError.enuMuestraError(CONST_ERR_1, exError)
@@ -132,7 +132,7 @@ Public Class frmHijoDatos
                 _intTipoFichero = enuTipoFichero.gXLS97
                 Me.Text = proNombreFichero
                 Try
-                    AxF1Book.Write(proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_XLS, _intTipoFichero)
+                    AxF1Book.Write(proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_XLS.ToLower, _intTipoFichero)
                 Catch exError As Exception
                 End Try
             End If
@@ -1002,9 +1002,9 @@ Public Class frmHijoDatos
             strNombreCompleto = ""
             Select Case _intTipoFichero
                 Case enuTipoFichero.gXLS97
-                    strNombreCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_XLS
+                    strNombreCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_XLS.ToLower
                 Case enuTipoFichero.gF1Book
-                    strNombreCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_VTS
+                    strNombreCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_VTS.ToLower
             End Select
             AxF1Book.Write(strNombreCompleto, _intTipoFichero)
         Catch exError As Exception
@@ -1348,7 +1348,7 @@ Public Class frmHijoDatos
         End If
     End Sub
 
-    Private Sub frmHijoDatos_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub frmHijoDatos_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
         If _blnCierraVentana = False Then
             ' Adding the toolbar to the panel removes it from this form, because a control has
             ' only one parent. It is placed to the right of the panel's first control, whose width
@@ -1363,7 +1363,7 @@ Public Class frmHijoDatos
         End If
     End Sub
 
-    Private Sub frmHijoDatos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
+    Private Sub frmHijoDatos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
         ' The toolbar is hidden rather than removed, so the next Enter only has to make it visible
         ' again.
         If CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(Me.tsBarraHerramientas) <> -1 Then

@@ -32,9 +32,16 @@ Public Module modAyudaPruebas
     ''' Cuando aparezca un formulario de tipo T (modal), ejecuta la acción sobre él.
     ''' </summary>
     Public Sub subContestaDialogo(Of T As Form)(ByVal subAccion As Action(Of T))
+        subContestaDialogo(Function() fntFormularioAbierto(Of T)(), subAccion)
+    End Sub
+
+    ''' <summary>
+    ''' Cuando fntBusca dé un formulario visible, ejecuta la acción sobre él.
+    ''' </summary>
+    Public Sub subContestaDialogo(Of T As Form)(ByVal fntBusca As Func(Of T), ByVal subAccion As Action(Of T))
         Dim tmrEspera As New Timer With {.Interval = 50}
         AddHandler tmrEspera.Tick, Sub()
-                                       Dim frmDialogo As T = fntFormularioAbierto(Of T)()
+                                       Dim frmDialogo As T = fntBusca()
                                        If frmDialogo IsNot Nothing AndAlso frmDialogo.Visible Then
                                            tmrEspera.Stop()
                                            subAccion(frmDialogo)
@@ -44,9 +51,38 @@ Public Module modAyudaPruebas
     End Sub
 
     ''' <summary>
+    ''' Acepta el siguiente diálogo común de Mono (fichero, imprimir, configurar página); en uno de
+    ''' fichero escribe antes strFichero como nombre.
+    ''' </summary>
+    Public Sub subContestaDialogoComun(Optional ByVal strFichero As String = Nothing)
+        subContestaDialogo(Of Form)(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "DialogForm"),
+            Sub(frm)
+                Dim udtCampo As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                If strFichero IsNot Nothing Then
+                    Dim dlgFichero As Object = frm.GetType.GetField("owner", udtCampo).GetValue(frm)
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", udtCampo).GetValue(dlgFichero), ComboBox).Text = strFichero
+                End If
+                CType(frm.AcceptButton, Button).PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Pulsa en frmMensaje el botón que da el resultado pedido.
     ''' </summary>
     Public Sub subContestaMensaje(ByVal udtResultado As DialogResult)
         subContestaDialogo(Of frmMensaje)(Sub(frm) CType(frm.Controls.Find("cmd" & udtResultado.ToString, True)(0), Button).PerformClick())
     End Sub
+
+    ''' <summary>
+    ''' El elemento de menú de nombre dado, en el menú del formulario o, si se ha fundido allí, en el
+    ''' de la ventana principal (Items.Find de Mono no baja a los submenús).
+    ''' </summary>
+    Public Function fntMenu(ByVal frm As Form, ByVal strNombre As String) As ToolStripItem
+        Return {frm, frm.MdiParent}.Where(Function(f) f IsNot Nothing).SelectMany(Function(f) f.Controls.Find("mnuPrincipal", True)) _
+            .SelectMany(Function(m) fntElementosMenu(CType(m, MenuStrip).Items)).First(Function(i) i.Name = strNombre)
+    End Function
+
+    Private Function fntElementosMenu(ByVal itmsMenu As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
+        Return itmsMenu.Cast(Of ToolStripItem).SelectMany(Function(i) If(TypeOf i Is ToolStripMenuItem, fntElementosMenu(CType(i, ToolStripMenuItem).DropDownItems).Concat({i}), {i}))
+    End Function
 End Module
