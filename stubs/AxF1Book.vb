@@ -14,7 +14,7 @@ Namespace AxTTF160
 
         Public Event ModifiedEvent(ByVal sender As Object, ByVal e As EventArgs)
 
-        Private WithEvents tabHojas As New TabControl With {.Dock = DockStyle.Fill, .Alignment = TabAlignment.Bottom}
+        Private tabHojas As New TabControl With {.Dock = DockStyle.Fill, .Alignment = TabAlignment.Bottom}
         Private WithEvents prnDocumento As New PrintDocument
         Private _intFilaImpresa As Integer
 
@@ -44,6 +44,7 @@ Namespace AxTTF160
             Next
             AddHandler grdNueva.CellValueChanged, AddressOf grdHoja_CellValueChanged
             AddHandler grdNueva.CellPainting, AddressOf grdHoja_CellPainting
+            AddHandler grdNueva.MouseMove, AddressOf grdHoja_MouseMove
             tabNueva.Controls.Add(grdNueva)
             tabHojas.TabPages.Add(tabNueva)
         End Sub
@@ -207,6 +208,22 @@ Namespace AxTTF160
         End Sub
 
         ''' <summary>
+        ''' Arrastrar con el botón izquierdo selecciona el bloque desde la celda activa (con Ctrl, lo añade).
+        ''' </summary>
+        Private Sub grdHoja_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+            Dim grdDatos As DataGridView = CType(sender, DataGridView)
+            Dim udtPunto As DataGridView.HitTestInfo = grdDatos.HitTest(e.X, e.Y)
+
+            If e.Button <> MouseButtons.Left OrElse udtPunto.Type <> DataGridViewHitTestType.Cell OrElse grdDatos.CurrentCell Is Nothing Then Return
+            If ModifierKeys <> Keys.Control Then grdDatos.ClearSelection()
+            For intColumna As Integer = Math.Min(grdDatos.CurrentCell.ColumnIndex, udtPunto.ColumnIndex) To Math.Max(grdDatos.CurrentCell.ColumnIndex, udtPunto.ColumnIndex)
+                For intFila As Integer = Math.Min(grdDatos.CurrentCell.RowIndex, udtPunto.RowIndex) To Math.Max(grdDatos.CurrentCell.RowIndex, udtPunto.RowIndex)
+                    grdDatos(intColumna, intFila).Selected = True
+                Next
+            Next
+        End Sub
+
+        ''' <summary>
         ''' Lee todas las hojas del libro; .vts y .xls tienen el mismo formato (HSSF).
         ''' </summary>
         Public Sub Read(ByVal strFichero As String, ByRef intTipoFichero As Integer)
@@ -268,11 +285,11 @@ Namespace AxTTF160
         ''' </summary>
         Public Sub EditCopy()
             Dim lstCeldas As IEnumerable(Of DataGridViewCell) = grdHoja(Sheet).SelectedCells.Cast(Of DataGridViewCell)()
+            Dim intPrimeraFila As Integer = lstCeldas.Min(Function(c) c.RowIndex)
             Dim intPrimeraColumna As Integer = lstCeldas.Min(Function(c) c.ColumnIndex)
-            Dim intUltimaColumna As Integer = lstCeldas.Max(Function(c) c.ColumnIndex)
 
-            Clipboard.SetText(String.Join(vbCrLf, Enumerable.Range(lstCeldas.Min(Function(c) c.RowIndex), lstCeldas.Max(Function(c) c.RowIndex) - lstCeldas.Min(Function(c) c.RowIndex) + 1).Select(
-                Function(intFila) String.Join(vbTab, Enumerable.Range(intPrimeraColumna, intUltimaColumna - intPrimeraColumna + 1).Select(Function(intColumna) Convert.ToString(grdHoja(Sheet)(intColumna, intFila).Value))))))
+            Clipboard.SetText(String.Join(vbCrLf, Enumerable.Range(intPrimeraFila, lstCeldas.Max(Function(c) c.RowIndex) - intPrimeraFila + 1).Select(
+                Function(intFila) String.Join(vbTab, Enumerable.Range(intPrimeraColumna, lstCeldas.Max(Function(c) c.ColumnIndex) - intPrimeraColumna + 1).Select(Function(intColumna) Convert.ToString(grdHoja(Sheet)(intColumna, intFila).Value))))))
         End Sub
 
         ''' <summary>
