@@ -1,7 +1,5 @@
 ' Ventana de datos (frmHijoDatos) sobre el sustituto de la hoja de cálculo: escribir, seleccionar,
 ' guardar, abrir, editar e imprimir, y las reglas de selección en que se apoyan las estadísticas.
-Imports V15_LibClasesVB
-
 Public Class tstHojaDatos
     Private Shared ReadOnly _strCarpeta As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, "tstHojaDatos" & Now.Ticks)).FullName
 
