@@ -112,6 +112,7 @@ Public Class frmBusquedaHijoTexto
                     Exit Function
                 End If
             Else
+                frmFormularioTexto.rtfTexto.Select(CInt(udtParametros.lngUltimaPosicion), Me.cboBuscar.Text.Length)
                 _blnPrimeraBusqueda = True
                 Exit Do
             End If
