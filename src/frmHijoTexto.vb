@@ -55,7 +55,7 @@ Public Class frmHijoTexto
                 proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 proNombreFichero = proNombreFichero.Substring(0, proNombreFichero.Length - 4)
                 Me.Text = proNombreFichero
-                rtfTexto.SaveFile(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto, RichTextBoxStreamType.PlainText)
+                rtfTexto.SaveFile(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto.ToLower, RichTextBoxStreamType.PlainText)
             End If
         End If
     End Sub
@@ -160,7 +160,7 @@ Public Class frmHijoTexto
     Private Sub subGuardaCambios()
         ' The folder passed to the constructor may not exist yet for a new document.
         If Not IO.Directory.Exists(proUbicacionFichero) Then IO.Directory.CreateDirectory(proUbicacionFichero)
-        rtfTexto.SaveFile(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto, RichTextBoxStreamType.PlainText)
+        rtfTexto.SaveFile(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto.ToLower, RichTextBoxStreamType.PlainText)
         ' Only a save through here clears the flag that triggers the prompt on close.
         _blnCambiaTexto = False
     End Sub

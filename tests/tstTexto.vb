@@ -28,12 +28,12 @@ Public Class tstTexto
     <Fact> Public Sub Guardar_CreaLaCarpetaYEscribeElTexto()
         Dim frmTexto As frmHijoTexto = frmNuevoTexto("primera linea")
         frmTexto.mnuGuardar.PerformClick()
-        Assert.Equal("primera linea", File.ReadAllText(Path.Combine(_strCarpeta, "nota.TXT")))
+        Assert.Equal("primera linea", File.ReadAllText(Path.Combine(_strCarpeta, "nota.txt")))
 
         subContestaDialogoComun(Path.Combine(_strCarpeta, "otra.txt"))
         frmTexto.mnuGuardarComo.PerformClick()
         Assert.Equal("otra", frmTexto.Text)
-        Assert.True(File.Exists(Path.Combine(_strCarpeta, "otra.TXT")))
+        Assert.Equal({"nota.txt", "otra.txt"}, Directory.GetFiles(_strCarpeta).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
         frmTexto.Close()
     End Sub
 
@@ -50,7 +50,7 @@ Public Class tstTexto
         frmTexto.Close()
         Assert.True(frmTexto.IsDisposed)
         Assert.True(frmTexto.tsBarraHerramientas.IsDisposed)
-        Assert.Equal("cambiado", File.ReadAllText(Path.Combine(_strCarpeta, "nota.TXT")))
+        Assert.Equal("cambiado", File.ReadAllText(Path.Combine(_strCarpeta, "nota.txt")))
     End Sub
 
     <Fact> Public Sub Edicion_ActuaSobreElTexto()
