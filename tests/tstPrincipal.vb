@@ -32,6 +32,7 @@ Public Class tstPrincipal
                 frm.Controls("cboUbicacion").Text = strCarpeta
                 If intPlantilla >= 0 Then subContestaMensaje(DialogResult.OK)
                 CType(frm.Controls("cmdAceptar"), Button).PerformClick()
+                If intPlantilla < 0 Then frm.Close()
             End Sub)
     End Sub
 
@@ -51,7 +52,6 @@ Public Class tstPrincipal
     <Fact> Public Sub Nuevo_SinPlantillaDaElError()
         lstErroresMostrados.Clear()
         subContestaNuevo(-1, strCarpetaNueva())
-        subContestaDialogo(Of frmNuevoDocumento)(Sub(frm) frm.Close())
         _frmPrincipal.mnuArcNuevo.PerformClick()
         Assert.Equal({"Es necesario seleccionar una plantilla"}, lstErroresMostrados)
     End Sub
