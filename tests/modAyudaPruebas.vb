@@ -32,15 +32,38 @@ Public Module modAyudaPruebas
     ''' Cuando aparezca un formulario de tipo T (modal), ejecuta la acción sobre él.
     ''' </summary>
     Public Sub subContestaDialogo(Of T As Form)(ByVal subAccion As Action(Of T))
+        subContestaDialogo(Function() fntFormularioAbierto(Of T)(), subAccion)
+    End Sub
+
+    ''' <summary>
+    ''' Cuando fntBusca dé un formulario visible, ejecuta la acción sobre él.
+    ''' </summary>
+    Public Sub subContestaDialogo(Of T As Form)(ByVal fntBusca As Func(Of T), ByVal subAccion As Action(Of T))
         Dim tmrEspera As New Timer With {.Interval = 50}
         AddHandler tmrEspera.Tick, Sub()
-                                       Dim frmDialogo As T = fntFormularioAbierto(Of T)()
+                                       Dim frmDialogo As T = fntBusca()
                                        If frmDialogo IsNot Nothing AndAlso frmDialogo.Visible Then
                                            tmrEspera.Stop()
                                            subAccion(frmDialogo)
                                        End If
                                    End Sub
         tmrEspera.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Acepta el siguiente diálogo común de Mono (fichero, imprimir, configurar página); en uno de
+    ''' fichero escribe antes strFichero como nombre.
+    ''' </summary>
+    Public Sub subContestaDialogoComun(Optional ByVal strFichero As String = Nothing)
+        subContestaDialogo(Of Form)(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "DialogForm"),
+            Sub(frm)
+                Dim udtCampo As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                If strFichero IsNot Nothing Then
+                    Dim dlgFichero As Object = frm.GetType.GetField("owner", udtCampo).GetValue(frm)
+                    CType(GetType(FileDialog).GetField("fileNameComboBox", udtCampo).GetValue(dlgFichero), ComboBox).Text = strFichero
+                End If
+                CType(frm.AcceptButton, Button).PerformClick()
+            End Sub)
     End Sub
 
     ''' <summary>
