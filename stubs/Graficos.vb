@@ -551,7 +551,7 @@ Namespace V15_LibClasesVB
             Dim fmtDerecha As New StringFormat With {.Alignment = StringAlignment.Far}
             Dim dblRango() As Double = If(_dblZoom, New Double() {_clsEjes(0).sngInicial, _clsEjes(0).sngFinal, _clsEjes(1).sngInicial, _clsEjes(1).sngFinal})
             Dim fntMarca As Func(Of Integer, Integer, Double) = Function(intEje, intMarca) dblRango(2 * intEje) + intMarca * (dblRango(2 * intEje + 1) - dblRango(2 * intEje)) / _clsEjes(intEje).intUnidades
-            Dim fntEtiqueta As Func(Of Integer, Integer, String) = Function(intEje, intMarca) fntMarca(intEje, intMarca).ToString("F" & _clsEjes(intEje).intDigitos)
+            Dim fntEtiqueta As Func(Of Integer, Integer, String) = Function(intEje, intMarca) fntMarca(intEje, intMarca).ToString(If(_dblZoom Is Nothing, "F" & _clsEjes(intEje).intDigitos, "G4"))
             Dim sngAnchoEtiquetas As Single = 0
             For intMarca As Integer = 0 To _clsEjes(1).intUnidades
                 sngAnchoEtiquetas = Math.Max(sngAnchoEtiquetas, grf.MeasureString(fntEtiqueta(1, intMarca), fntTexto).Width)

@@ -204,33 +204,25 @@ Public Class tstGraficos
         frmHijo.Close()
     End Sub
 
-    <Fact> Public Sub Cursores_MuestranLosValoresBajoElRatonHastaElSegundoClic()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("Cursores")
+    ''' <summary>
+    ''' Cursores y zoom: el botón queda pulsado, arrastrar el ratón cambia el dibujo (cursor con sus
+    ''' valores, escala del rectángulo) y el segundo clic lo deja como estaba.
+    ''' </summary>
+    <Fact> Public Sub CursoresYZoom_CambianElDibujoConElRatonHastaElSegundoClic()
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("CursoresZoom")
         Dim bytAntes() As Byte = bytDibujo(frmHijo)
 
-        subPulsaBarra(frmHijo.cmdtsbCursores)
-        Assert.True(frmHijo.cmdtsbCursores.Checked)
-        subRaton(frmHijo, "MouseMove", 200, 100)
-        Assert.NotEqual(bytAntes, bytDibujo(frmHijo))
-        subPulsaBarra(frmHijo.cmdtsbCursores)
-        Assert.False(frmHijo.cmdtsbCursores.Checked)
-        Assert.Equal(bytAntes, bytDibujo(frmHijo))
-        frmHijo.Close()
-    End Sub
-
-    <Fact> Public Sub Zoom_AmpliaElRectanguloArrastradoHastaElSegundoClic()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("Zoom")
-        Dim bytAntes() As Byte = bytDibujo(frmHijo)
-
-        subPulsaBarra(frmHijo.cmdtsbZoom)
-        Assert.True(frmHijo.cmdtsbZoom.Checked)
-        subRaton(frmHijo, "MouseDown", 100, 60)
-        subRaton(frmHijo, "MouseMove", 250, 150)
-        subRaton(frmHijo, "MouseUp", 250, 150)
-        Assert.NotEqual(bytAntes, bytDibujo(frmHijo))
-        subPulsaBarra(frmHijo.cmdtsbZoom)
-        Assert.False(frmHijo.cmdtsbZoom.Checked)
-        Assert.Equal(bytAntes, bytDibujo(frmHijo))
+        For Each tsbBoton As ToolStripButton In {frmHijo.cmdtsbCursores, frmHijo.cmdtsbZoom}
+            subPulsaBarra(tsbBoton)
+            Assert.True(tsbBoton.Checked)
+            subRaton(frmHijo, "MouseDown", 100, 60)
+            subRaton(frmHijo, "MouseMove", 250, 150)
+            subRaton(frmHijo, "MouseUp", 250, 150)
+            Assert.NotEqual(bytAntes, bytDibujo(frmHijo))
+            subPulsaBarra(tsbBoton)
+            Assert.False(tsbBoton.Checked)
+            Assert.Equal(bytAntes, bytDibujo(frmHijo))
+        Next
         frmHijo.Close()
     End Sub
 
