@@ -3,11 +3,26 @@ Imports V15_LibClasesVB
 
 Public Module modAyudaPruebas
     Private _frmPrincipal As frmMDIPrincipal
+    Private _lstContestaciones As New List(Of Timer)
+    Private WithEvents _tmrGuardaErrores As New Timer With {.Interval = 50}
+    ''' <summary>
+    ''' Textos de los frmError que han aparecido; se cierran solos para que ninguno bloquee.
+    ''' </summary>
+    Public lstErroresMostrados As New List(Of String)
+
+    Private Sub _tmrGuardaErrores_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles _tmrGuardaErrores.Tick
+        Dim frmMostrado As frmError = fntFormularioAbierto(Of frmError)()
+        If frmMostrado IsNot Nothing AndAlso frmMostrado.Visible Then
+            lstErroresMostrados.Add(frmMostrado.Controls.OfType(Of TextBox).First.Text)
+            frmMostrado.Close()
+        End If
+    End Sub
 
     ''' <summary>
     ''' Arranca frmInicio y espera a que su timer abra la ventana principal.
     ''' </summary>
     Public Function frmArrancaPrincipal() As frmMDIPrincipal
+        _tmrGuardaErrores.Start()
         If _frmPrincipal Is Nothing OrElse _frmPrincipal.IsDisposed Then
             Dim frmSplash As New frmInicio
             frmSplash.Show()
@@ -47,7 +62,16 @@ Public Module modAyudaPruebas
                                            subAccion(frmDialogo)
                                        End If
                                    End Sub
+        _lstContestaciones.Add(tmrEspera)
         tmrEspera.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Anula las contestaciones que ningún diálogo ha consumido.
+    ''' </summary>
+    Public Sub subCancelaContestaciones()
+        _lstContestaciones.ForEach(Sub(tmr) tmr.Stop())
+        _lstContestaciones.Clear()
     End Sub
 
     ''' <summary>
@@ -72,4 +96,17 @@ Public Module modAyudaPruebas
     Public Sub subContestaMensaje(ByVal udtResultado As DialogResult)
         subContestaDialogo(Of frmMensaje)(Sub(frm) CType(frm.Controls.Find("cmd" & udtResultado.ToString, True)(0), Button).PerformClick())
     End Sub
+
+    ''' <summary>
+    ''' El elemento de menú de nombre dado, en el menú del formulario o, si se ha fundido allí, en el
+    ''' de la ventana principal (Items.Find de Mono no baja a los submenús).
+    ''' </summary>
+    Public Function fntMenu(ByVal frm As Form, ByVal strNombre As String) As ToolStripItem
+        Return {frm, frm.MdiParent}.Where(Function(f) f IsNot Nothing).SelectMany(Function(f) f.Controls.Find("mnuPrincipal", True)) _
+            .SelectMany(Function(m) fntElementosMenu(CType(m, MenuStrip).Items)).First(Function(i) i.Name = strNombre)
+    End Function
+
+    Private Function fntElementosMenu(ByVal itmsMenu As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
+        Return itmsMenu.Cast(Of ToolStripItem).SelectMany(Function(i) If(TypeOf i Is ToolStripMenuItem, fntElementosMenu(CType(i, ToolStripMenuItem).DropDownItems).Concat({i}), {i}))
+    End Function
 End Module
