@@ -7,39 +7,41 @@ Public Class tstGraficos
     Private Shared ReadOnly _strCarpeta As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, "tstGraficos" & Now.Ticks)).FullName
 
     ''' <summary>
-    ''' Gráfico como lo hace frmHijoDatos.subAsistenteGraficosEstaticos con las columnas dadas: la primera
-    ''' es X y cada otra un trazo; el asistente se acepta.
+    ''' Ventana de datos hija de la principal con las columnas dadas desde A1.
     ''' </summary>
-    Private Shared Function frmGrafico(ByVal strNombre As String, ByVal ParamArray dblColumnas()() As Double) As frmHijoGraficosEstaticos
-        Dim clsError As New clsError
-        Dim frmPrincipal As frmMDIPrincipal = frmArrancaPrincipal()
-        Dim frmHijo As New frmHijoGraficosEstaticos(strNombre, _strCarpeta, clsError, 1, frmHijoGraficosEstaticos.enuDistribucionGraficos.gAnchura)
-
-        With frmHijo.proPaginaGraficos.proGrafico(0)
-            For intTrazo As Integer = 0 To dblColumnas.Length - 2
-                .subTrazoAnade(clsError, clrNumeroColor(intTrazo), clsGraficoTrazo.enuTipo.gLineasPuntos, clrNumeroColor(intTrazo + 1), True, 5, 1, 1, True, clsGrafico.enuDatosInstantaneosPosicion.gDerecha)
+    Private Shared Function frmHojaConDatos(ByVal ParamArray dblColumnas()() As Double) As frmHijoDatos
+        Dim frmDatos As New frmHijoDatos("Datos", _strCarpeta, enuTipoFichero.gXLS97, False, New clsError)
+        frmDatos.MdiParent = frmArrancaPrincipal()
+        frmDatos.Show()
+        For intColumna As Integer = 0 To dblColumnas.Length - 1
+            For intFila As Integer = 0 To dblColumnas(intColumna).Length - 1
+                grdHoja(frmDatos)(intColumna, intFila).Value = dblColumnas(intColumna)(intFila)
             Next
-            subContestaDialogo(Of frmAsistenteGraficoEstatico)(Sub(frm) frm.cmdAceptar.PerformClick())
-            Assert.Equal(DialogResult.OK, New frmAsistenteGraficoEstatico("A1:C4", (dblColumnas.Length - 1).ToString, frmHijo.proPaginaGraficos).ShowDialog())
-            For intFila As Integer = 0 To dblColumnas(0).Length - 1
-                For intTrazo As Integer = 1 To dblColumnas.Length - 1
-                    .subTrazoPintaValorEstatico(clsError, intTrazo - 1, dblColumnas(0)(intFila), dblColumnas(intTrazo)(intFila))
-                Next
-            Next
-            For intTrazo As Integer = 0 To .proTrazoNumero - 1
-                .subTrazoOrdenaDatosEjeX(clsError, intTrazo)
-            Next
-            .subEjeAutoDimension(clsError)
-        End With
-        frmHijo.MdiParent = frmPrincipal
-        frmHijo.Show()
-        Application.DoEvents()
-        Assert.False(clsError.proHayErrores)
-        Return frmHijo
+        Next
+        Return frmDatos
     End Function
 
-    Private Shared Function frmGraficoPrueba(ByVal strNombre As String) As frmHijoGraficosEstaticos
-        Return frmGrafico(strNombre, {3, 1, 2, 4}, {-2.5, 7, 1 / 3, 0}, {10, 20, 30, 40})
+    Private Shared Sub subCierraSinGuardar(ByVal frmDatos As frmHijoDatos)
+        subContestaMensaje(DialogResult.No)
+        frmDatos.Close()
+        subCancelaContestaciones()
+    End Sub
+
+    ''' <summary>
+    ''' Gráfico del asistente (botón de la barra) sobre todas las columnas dadas de una ventana de datos,
+    ''' que luego se cierra: la primera columna es X y cada otra un trazo.
+    ''' </summary>
+    Private Shared Function frmGrafico(ByVal ParamArray dblColumnas()() As Double) As frmHijoGraficosEstaticos
+        Dim frmDatos As frmHijoDatos = frmHojaConDatos(dblColumnas)
+        subSelecciona(frmDatos, {1, 1, dblColumnas.Length, dblColumnas(0).Length})
+        subContestaDialogo(Of frmAsistenteGraficoEstatico)(Sub(frm) frm.cmdAceptar.PerformClick())
+        subPulsaBarra(frmDatos.cmdtsbGrafico)
+        frmGrafico = CType(frmArrancaPrincipal().ActiveMdiChild, frmHijoGraficosEstaticos)
+        subCierraSinGuardar(frmDatos)
+    End Function
+
+    Private Shared Function frmGraficoPrueba() As frmHijoGraficosEstaticos
+        Return frmGrafico({3, 1, 2, 4}, {-2.5, 7, 1 / 3, 0}, {10, 20, 30, 40})
     End Function
 
     ''' <summary>
@@ -89,21 +91,30 @@ Public Class tstGraficos
         Return strTexto
     End Function
 
-    <Fact> Public Sub Asistente_DaUnTrazoPorCadaColumnaTrasLaDeX()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("Asistente")
+    ''' <summary>
+    ''' Herramientas > Gráfico con una sola columna da el error del programa; con varias, el asistente
+    ''' da un trazo por cada columna tras la de X.
+    ''' </summary>
+    <Fact> Public Sub Asistente_UnaColumnaDaErrorYCadaOtraEsUnTrazo()
+        Dim frmDatos As frmHijoDatos = frmHojaConDatos({1, 2}, {3, 4})
+        lstErroresMostrados.Clear()
+        subSelecciona(frmDatos, {2, 1, 2, 2})
+        fntMenu(frmDatos, "mnuGrafico").PerformClick()
+        Assert.Equal({"Debemos seleccionar más de una columna"}, lstErroresMostrados)
+        subCierraSinGuardar(frmDatos)
 
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba()
         Assert.Equal(2, frmHijo.proPaginaGraficos.proGrafico(0).proTrazoNumero)
-        Assert.Equal("Asistente", frmHijo.Text)
         frmHijo.Close()
     End Sub
 
     <Fact> Public Sub GuardarGuardarComoYAbrir_MuestranElMismoGrafico()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("Original")
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba()
         frmHijo.proPaginaGraficos.proGrafico(0).proTitulo = "Título con acentos"
         frmHijo.proPaginaGraficos.proGrafico(0).proEjeTitulo(clsGrafico.enuGrupoEjes.gX, 0) = "Valores X"
 
         frmHijo.mnuGuardar.PerformClick()
-        Assert.Contains("Título con acentos", IO.File.ReadAllText(_strCarpeta & "/Original.grp"))
+        Assert.Contains("Título con acentos", IO.File.ReadAllText(frmHijo.proUbicacionFichero & "/" & frmHijo.proNombreFichero & ".grp"))
         subContestaDialogoComun(_strCarpeta & "/Copia.grp")
         frmHijo.mnuGuardarComo.PerformClick()
         subContestaDialogoComun(_strCarpeta & "/Copia.grp")
@@ -117,7 +128,7 @@ Public Class tstGraficos
     End Sub
 
     <Fact> Public Sub GuardarImagenYCopiarImagen_DanElDibujo()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("Imagen")
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba()
 
         subContestaDialogoComun(_strCarpeta & "/Imagen.png")
         frmHijo.mnuGuardarImagenComo.PerformClick()
@@ -129,12 +140,13 @@ Public Class tstGraficos
     End Sub
 
     <Fact> Public Sub VistaPreliminarPropiedadesEImprimir_LlevanElGraficoALaImpresora()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("Imprime")
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba()
         Dim strCarpetaPdf As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/PDF"
         Dim intPdfs As Integer = IO.Directory.GetFiles(strCarpetaPdf).Length
         Dim pdcVista As Printing.PrintDocument = Nothing
 
-        subContestaDialogo(Of PrintPreviewDialog)(Sub(frm)
+        subContestaDialogo(Of PrintPreviewDialog)(Function() Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault(Function(frm) frm.Visible),
+                                                  Sub(frm)
                                                       pdcVista = frm.Document
                                                       frm.Close()
                                                   End Sub)
@@ -154,7 +166,7 @@ Public Class tstGraficos
     End Sub
 
     <Fact> Public Sub Propiedades_ElTituloCambiadoSeVeTrasAceptar()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("Propiedades")
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba()
         Dim bytAntes() As Byte = bytDibujo(frmHijo)
 
         subContestaDialogoGrafico("Propiedades del gráfico", Sub(pgrPropiedades)
@@ -168,7 +180,7 @@ Public Class tstGraficos
     End Sub
 
     <Fact> Public Sub ListadoDeDatos_DaLosValoresDeCadaTrazoOrdenadosPorX()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGrafico("Listado", {2, 1, 2}, {5, 6, 7}, {-1, 0, 1})
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGrafico({2, 1, 2}, {5, 6, 7}, {-1, 0, 1})
 
         Assert.Equal(vbCrLf & "Trazo 1" & vbCrLf & "X" & vbTab & "Y" & vbCrLf & "1" & vbTab & "6" & vbCrLf & "2" & vbTab & "5" & vbCrLf & "2" & vbTab & "7" & vbCrLf &
                      "Trazo 2" & vbCrLf & "X" & vbTab & "Y" & vbCrLf & "1" & vbTab & "0" & vbCrLf & "2" & vbTab & "-1" & vbCrLf & "2" & vbTab & "1" & vbCrLf, strListado(frmHijo))
@@ -180,7 +192,7 @@ Public Class tstGraficos
     ''' primero apilados (horizontal), del tercero en columnas (vertical) y del segundo en rejilla (mixto).
     ''' </summary>
     <Fact> Public Sub Contenido_HorizontalVerticalYMixtoColocanLosGraficos()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("Contenido")
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba()
         Dim clsError As New clsError
         Dim clrFondos() As Color = {Color.Red, Color.Lime, Color.Blue}
         Dim intFondos() As Integer = clrFondos.Select(Function(clrFondo) clrFondo.ToArgb).ToArray
@@ -209,7 +221,7 @@ Public Class tstGraficos
     ''' valores, escala del rectángulo) y el segundo clic lo deja como estaba.
     ''' </summary>
     <Fact> Public Sub CursoresYZoom_CambianElDibujoConElRatonHastaElSegundoClic()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba("CursoresZoom")
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba()
         Dim bytAntes() As Byte = bytDibujo(frmHijo)
 
         For Each tsbBoton As ToolStripButton In {frmHijo.cmdtsbCursores, frmHijo.cmdtsbZoom}
@@ -231,7 +243,7 @@ Public Class tstGraficos
     ''' escala de anchura no nula cuando todos son iguales; los ejes fijos no cambian.
     ''' </summary>
     <Fact> Public Sub EjeAutoDimension_AbarcaNegativosEIgualesYRespetaLosFijos()
-        Dim frmHijo As frmHijoGraficosEstaticos = frmGrafico("Ejes", {-3, 7}, {5, 5})
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGrafico({-3, 7}, {5, 5})
         Dim clsEje As clsGrafico = frmHijo.proPaginaGraficos.proGrafico(0)
 
         Assert.Equal({-4.0F, 8.0F, 6}, {clsEje.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gX, 0), clsEje.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gX, 0), clsEje.proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gX, 0)})
