@@ -268,6 +268,7 @@ Namespace V15_LibClasesVB
             Set(ByVal value As Boolean)
                 _blnZoomActivo = value
                 _dblZoom = Nothing
+                _pntZoomInicio = Nothing
                 _pnlPanel.Invalidate()
             End Set
         End Property
