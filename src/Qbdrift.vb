@@ -38,6 +38,7 @@ Module Qbdrift
         n = dbln
         m = dblm
         it = dblit
+        strGenFijaLineas = ""
 
         ' NN = 2n draws per line per generation, so n = 50 gives 100. If n < 1, NN keeps its
         ' earlier value.

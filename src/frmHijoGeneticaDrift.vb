@@ -185,8 +185,8 @@ Public Class frmHijoGeneticaDrift
     Private Sub subEjecucionTestaEntrada(ByRef cntCampo As cntTexto, ByVal dblMaximo As Double, ByVal dblMinimo As Double)
         'Realiza aceptación de valores correctos de los Data Entry.
         Try
-            Dim sngValor As Single = CDbl(cntCampo.proCajaTexto)
-            If sngValor < dblMinimo Or sngValor > dblMaximo Then
+            Dim dblValor As Double = CDbl(cntCampo.proCajaTexto)
+            If dblValor < dblMinimo Or dblValor > dblMaximo Then
                 cntCampo.proCajaTexto = dblMinimo
             End If
         Catch excepcion As Exception
