@@ -6,7 +6,7 @@ Namespace V10_LibControlesVB
         Public Event evtTextChanged(ByVal sender As Object, ByVal e As EventArgs)
         Public Event evtTextValidated(ByVal sender As Object, ByVal e As EventArgs)
 
-        Private WithEvents lblEtiqueta As New Label With {.Dock = DockStyle.Left, .AutoSize = False}
+        Private WithEvents lblEtiqueta As New Label With {.Dock = DockStyle.Fill, .AutoSize = False}
         Private WithEvents txtCaja As New TextBox With {.Dock = DockStyle.Right}
         Private ttpAyuda As New ToolTip
         Private _intCajaLargoTexto As Integer = 40
@@ -19,7 +19,6 @@ Namespace V10_LibControlesVB
         Protected Overrides Sub OnResize(ByVal e As EventArgs)
             MyBase.OnResize(e)
             txtCaja.Width = _intCajaLargoTexto
-            lblEtiqueta.Width = Math.Max(0, Width - _intCajaLargoTexto)
         End Sub
 
         Private Sub txtCaja_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtCaja.TextChanged
