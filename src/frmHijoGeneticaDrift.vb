@@ -614,7 +614,7 @@ Public Class frmHijoGeneticaDrift
     End Sub
     Private Sub cntJJ_evtTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cntJJ.evtTextChanged
         'Caso de que se elijan los datos antes de los cálculos
-        If IsNothing(FREC) Then Exit Sub
+        If Not Me.cntJJ.Enabled Then Exit Sub
         If IsNothing(Me.cntJJ) Then Exit Sub
         ' Non-numeric text is left as typed instead of being reset to 1, so a half-typed value is
         ' not overwritten.

@@ -9,10 +9,11 @@ Public Class tstDeriva
         Dim frmPrincipal As frmMDIPrincipal = frmArrancaPrincipal()
         subContestaDialogo(Of frmNuevoDocumento)(
             Sub(frm)
-                For Each lviPlantilla As ListViewItem In CType(frm.Controls.Find("lvwListadoPlantillas", True)(0), ListView).Items
+                For Each lviPlantilla As ListViewItem In frm.lvwListadoPlantillas.Items
                     lviPlantilla.Selected = (lviPlantilla.IndentCount = enuTipoDocumentoPlantilla.gDocumentoGeneticaDrift)
                 Next
-                CType(frm.Controls.Find("cmdAceptar", True)(0), Button).PerformClick()
+                frm.txtNombreFichero.Text = "Deriva"
+                frm.cmdAceptar.PerformClick()
             End Sub)
         frmPrincipal.mnuArcNuevo.PerformClick()
         Return CType(frmPrincipal.ActiveMdiChild, frmHijoGeneticaDrift)
@@ -65,6 +66,9 @@ Public Class tstDeriva
 
         frmDeriva.cntJJ.proCajaTexto = "7"
         Assert.Contains("Data Generation 7", frmDeriva.lDatosGrafico.Text)
+        frmDeriva.cntJJ.proCajaTexto = "15"
+        Assert.Equal("1", frmDeriva.cntJJ.proCajaTexto)
+        frmDeriva.cntJJ.proCajaTexto = "7"
 
         ' Editar una entrada borra los resultados hasta el siguiente Run.
         frmDeriva.cntPo.proCajaTexto = "0.3"
@@ -82,8 +86,6 @@ Public Class tstDeriva
         frmDeriva.cntit.proCajaTexto = "5"
         frmDeriva.mnuRun.PerformClick()
         Assert.Equal({"0.99", "2", "2", "5"}, {frmDeriva.cntPo.proCajaTexto, frmDeriva.cntn.proCajaTexto, frmDeriva.cntm.proCajaTexto, frmDeriva.cntit.proCajaTexto})
-        frmDeriva.cntJJ.proCajaTexto = "8"
-        Assert.Equal("1", frmDeriva.cntJJ.proCajaTexto)
         frmDeriva.Close()
     End Sub
 End Class
