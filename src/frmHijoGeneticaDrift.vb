@@ -540,7 +540,7 @@ Public Class frmHijoGeneticaDrift
     ''' Requires the form to be an MDI child of frmMDIPrincipal, because the Enter, Leave and
     ''' Closing handlers all cast MdiParent to it.
     ''' </summary>
-    Private Sub frmHijoTexto_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub frmHijoTexto_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
         'La ventana recibe el foco.
         'Suprime la acción si la ventana está cerrándose.
         If Not Me._blnCierraVentana Then
@@ -561,7 +561,7 @@ Public Class frmHijoGeneticaDrift
     ''' <summary>
     ''' Only the toolbar of the child that has focus stays visible, and Enter shows it again.
     ''' </summary>
-    Private Sub frmHijoTexto_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Leave
+    Private Sub frmHijoTexto_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
         'La ventana pierde el foco.
 
         'Oculta la Barra de Herramientas de la barra de Estado.
