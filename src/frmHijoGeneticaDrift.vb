@@ -199,6 +199,8 @@ Public Class frmHijoGeneticaDrift
         Dim dblM As Double
         Dim lngIT As Double
 
+        'Valida la entrada en edición antes del cálculo: la barra de herramientas no toma el foco.
+        Me.cntPo.Focus()
         ' Editing any input disables cntJJ, and a run enables it again so another generation can
         ' be picked.
         Me.cntJJ.Enabled = True

@@ -56,14 +56,19 @@ Public Class tstDeriva
 
     <Fact> Public Sub Ejecuta_MuestraFijacionesYClasesDeLaGeneracionElegida()
         Dim frmDeriva As frmHijoGeneticaDrift = frmAbreDeriva()
+        Dim ctlBarras As Control.ControlCollection = frmArrancaPrincipal().tscPrincipal.ContentPanel.Controls
         Assert.Equal(0.5, CDbl(frmDeriva.cntPo.proCajaTexto))
-        Assert.Equal("10", frmDeriva.cntm.proCajaTexto)
+        Assert.True(ctlBarras.Contains(frmDeriva.tsBarraHerramientas))
 
-        frmDeriva.mnuRun.PerformClick()
+        ' Se edita n y se ejecuta desde la barra sin dejar la caja; luego se elige la generación.
+        frmDeriva.cntn.Focus()
+        frmDeriva.cntn.proCajaTexto = "12"
+        ' En Mono PerformClick no llega a ItemClicked.
+        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmDeriva.tsBarraHerramientas, {New ToolStripItemClickedEventArgs(frmDeriva.cmdtsbRun)})
         Assert.Contains("LINES FIXED FOR (A) ", frmDeriva.lblPrimerosDatos.Text)
         Assert.Contains("Data Generation 1", frmDeriva.lDatosGrafico.Text)
         Assert.EndsWith("Total: 10", frmDeriva.lDatosGrafico.Text)
-
+        frmDeriva.cntJJ.Focus()
         frmDeriva.cntJJ.proCajaTexto = "7"
         Assert.Contains("Data Generation 7", frmDeriva.lDatosGrafico.Text)
         frmDeriva.cntJJ.proCajaTexto = "15"
@@ -76,6 +81,7 @@ Public Class tstDeriva
         Assert.Equal("", frmDeriva.lDatosGrafico.Text)
         Assert.False(frmDeriva.cntJJ.Enabled)
         frmDeriva.Close()
+        Assert.False(ctlBarras.Contains(frmDeriva.tsBarraHerramientas))
     End Sub
 
     <Fact> Public Sub Ejecuta_ValoresFueraDeRangoPasanAlMinimo()
