@@ -80,6 +80,11 @@ Public Class tstDeriva
         Assert.Equal("", frmDeriva.lblPrimerosDatos.Text)
         Assert.Equal("", frmDeriva.lDatosGrafico.Text)
         Assert.False(frmDeriva.cntJJ.Enabled)
+
+        frmDeriva.mnuEsquema.PerformClick()
+        Dim frmEsquema As frmHijoGeneticaEsquema = fntFormularioAbierto(Of frmHijoGeneticaEsquema)()
+        Assert.NotNull(frmEsquema.pbImagenEsquema.Image)
+        frmEsquema.Close()
         frmDeriva.Close()
         Assert.False(ctlBarras.Contains(frmDeriva.tsBarraHerramientas))
     End Sub
