@@ -119,7 +119,7 @@ Public Class frmHijoDatos
                 _intTipoFichero = enuTipoFichero.gF1Book
                 Me.Text = proNombreFichero
                 Try
-                    AxF1Book.Write(proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_VTS, _intTipoFichero)
+                    AxF1Book.Write(proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_VTS.ToLower, _intTipoFichero)
                 Catch exError As Exception
                     udtError = New frmError
                     udtError.enuMuestraError(CONST_ERR_1, exError)
@@ -132,7 +132,7 @@ Public Class frmHijoDatos
                 _intTipoFichero = enuTipoFichero.gXLS97
                 Me.Text = proNombreFichero
                 Try
-                    AxF1Book.Write(proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_XLS, _intTipoFichero)
+                    AxF1Book.Write(proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_XLS.ToLower, _intTipoFichero)
                 Catch exError As Exception
                 End Try
             End If
@@ -1002,9 +1002,9 @@ Public Class frmHijoDatos
             strNombreCompleto = ""
             Select Case _intTipoFichero
                 Case enuTipoFichero.gXLS97
-                    strNombreCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_XLS
+                    strNombreCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_XLS.ToLower
                 Case enuTipoFichero.gF1Book
-                    strNombreCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_VTS
+                    strNombreCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_VTS.ToLower
             End Select
             AxF1Book.Write(strNombreCompleto, _intTipoFichero)
         Catch exError As Exception
