@@ -185,8 +185,8 @@ Public Class frmHijoGeneticaDrift
     Private Sub subEjecucionTestaEntrada(ByRef cntCampo As cntTexto, ByVal dblMaximo As Double, ByVal dblMinimo As Double)
         'Realiza aceptación de valores correctos de los Data Entry.
         Try
-            Dim sngValor As Single = CDbl(cntCampo.proCajaTexto)
-            If sngValor < dblMinimo Or sngValor > dblMaximo Then
+            Dim dblValor As Double = CDbl(cntCampo.proCajaTexto)
+            If dblValor < dblMinimo Or dblValor > dblMaximo Then
                 cntCampo.proCajaTexto = dblMinimo
             End If
         Catch excepcion As Exception
@@ -199,6 +199,8 @@ Public Class frmHijoGeneticaDrift
         Dim dblM As Double
         Dim lngIT As Double
 
+        'Valida la entrada en edición antes del cálculo: la barra de herramientas no toma el foco.
+        Me.cntPo.Focus()
         ' Editing any input disables cntJJ, and a run enables it again so another generation can
         ' be picked.
         Me.cntJJ.Enabled = True
@@ -614,7 +616,7 @@ Public Class frmHijoGeneticaDrift
     End Sub
     Private Sub cntJJ_evtTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cntJJ.evtTextChanged
         'Caso de que se elijan los datos antes de los cálculos
-        If IsNothing(FREC) Then Exit Sub
+        If Not Me.cntJJ.Enabled Then Exit Sub
         If IsNothing(Me.cntJJ) Then Exit Sub
         ' Non-numeric text is left as typed instead of being reset to 1, so a half-typed value is
         ' not overwritten.
