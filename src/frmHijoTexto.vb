@@ -150,6 +150,9 @@ Public Class frmHijoTexto
             ' ----------------------- FIN BARRA DE HERRAMIENTAS ----------------------------------------------
 
             _udtPropiedadBusqueda = New V15_LibClasesVB.udtParametrosBusqueda
+            For Each ctlVista As Control In dlgVistaPreliminar.Controls
+                If TypeOf ctlVista Is ToolBar Then AddHandler CType(ctlVista, ToolBar).ButtonClick, AddressOf subVistaPreliminarImprime
+            Next
             If blnAbrir Then rtfTexto.LoadFile(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto, RichTextBoxStreamType.PlainText)
         Catch ex As Exception
             clsError.subAnadeMensaje(ex)
@@ -184,6 +187,16 @@ Public Class frmHijoTexto
             Dim frm As New V15_LibClasesVB.frmError
             frm.enuMuestraError("frmHijTex subImprimir:", ex)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The print button of Mono's preview dialog (the first of its ToolBar) prints nothing by itself.
+    ''' </summary>
+    Private Sub subVistaPreliminarImprime(ByVal sender As Object, ByVal e As ToolBarButtonClickEventArgs)
+        If CType(sender, ToolBar).Buttons.IndexOf(e.Button) = 0 Then
+            prnImprimirDocumento.PrintController = New System.Drawing.Printing.StandardPrintController
+            prnImprimirDocumento.Print()
+        End If
     End Sub
 
 #End Region

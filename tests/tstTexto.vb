@@ -112,8 +112,9 @@ Public Class tstTexto
                 dlg.Document.PrintController = ctlVista
                 dlg.Document.Print()
                 intPaginas = ctlVista.GetPreviewPageInfo.Length
-                dlg.Document.PrintController = New StandardPrintController
-                dlg.Document.Print()
+                Dim tlbVista As ToolBar = dlg.Controls.OfType(Of ToolBar).First
+                GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                    .Invoke(tlbVista, {New ToolBarButtonClickEventArgs(tlbVista.Buttons(0))})
                 dlg.Close()
             End Sub)
         frmTexto.mnuImprimir.PerformClick()
