@@ -69,10 +69,14 @@ Public Class tstPrincipal
         Dim strIniOriginal As String = File.ReadAllText(strFicheroIni)
         File.WriteAllText(strTexto, "hola")
         Try
-            modModuloGeneral.subEscribeParametroFicheroINI("General", "Apertura Automática Activa", "True", strFicheroIni)
-            modModuloGeneral.subEscribeParametroFicheroINI("General", "Apertura Automática Fichero", strTexto, strFicheroIni)
-            modModuloGeneral.subEscribeParametroFicheroINI("General", "Apertura Automática Maximiza", "True", strFicheroIni)
             Dim frmReinicio As New frmMDIPrincipal(New clsError)
+            subContestaDialogoComun(strTexto)
+            subContestaMensaje(DialogResult.Yes)
+            frmReinicio.mnuArcAperturaAutomatica.PerformClick()
+            Assert.True(frmReinicio.mnuArcAperturaAutomatica.Checked)
+            frmReinicio.subGuardaConfiguracion()
+
+            frmReinicio = New frmMDIPrincipal(New clsError)
             Dim frmTexto As frmHijoTexto = Assert.Single(frmReinicio.MdiChildren.OfType(Of frmHijoTexto))
             Assert.Equal("hola", frmTexto.rtfTexto.Text)
             Assert.Equal(FormWindowState.Maximized, frmTexto.WindowState)
