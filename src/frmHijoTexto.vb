@@ -55,7 +55,7 @@ Public Class frmHijoTexto
                 proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 proNombreFichero = proNombreFichero.Substring(0, proNombreFichero.Length - 4)
                 Me.Text = proNombreFichero
-                rtfTexto.SaveFile(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto.ToLower, RichTextBoxStreamType.PlainText)
+                IO.File.WriteAllText(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto.ToLower, rtfTexto.Text, System.Text.Encoding.Default)
             End If
         End If
     End Sub
@@ -153,7 +153,7 @@ Public Class frmHijoTexto
             For Each ctlVista As Control In dlgVistaPreliminar.Controls
                 If TypeOf ctlVista Is ToolBar Then AddHandler CType(ctlVista, ToolBar).ButtonClick, AddressOf subVistaPreliminarImprime
             Next
-            If blnAbrir Then rtfTexto.LoadFile(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto, RichTextBoxStreamType.PlainText)
+            If blnAbrir Then rtfTexto.Text = IO.File.ReadAllText(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto, System.Text.Encoding.Default)
         Catch ex As Exception
             clsError.subAnadeMensaje(ex)
         End Try
@@ -163,7 +163,7 @@ Public Class frmHijoTexto
     Private Sub subGuardaCambios()
         ' The folder passed to the constructor may not exist yet for a new document.
         If Not IO.Directory.Exists(proUbicacionFichero) Then IO.Directory.CreateDirectory(proUbicacionFichero)
-        rtfTexto.SaveFile(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto.ToLower, RichTextBoxStreamType.PlainText)
+        IO.File.WriteAllText(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto.ToLower, rtfTexto.Text, System.Text.Encoding.Default)
         ' Only a save through here clears the flag that triggers the prompt on close.
         _blnCambiaTexto = False
     End Sub

@@ -26,9 +26,9 @@ Public Class tstTexto
     End Sub
 
     <Fact> Public Sub Guardar_CreaLaCarpetaYEscribeElTexto()
-        Dim frmTexto As frmHijoTexto = frmNuevoTexto("primera linea")
+        Dim frmTexto As frmHijoTexto = frmNuevoTexto("primera línea")
         frmTexto.mnuGuardar.PerformClick()
-        Assert.Equal("primera linea", File.ReadAllText(Path.Combine(_strCarpeta, "nota.txt")))
+        Assert.Equal("primera línea", File.ReadAllText(Path.Combine(_strCarpeta, "nota.txt")))
 
         subContestaDialogoComun(Path.Combine(_strCarpeta, "otra.txt"))
         frmTexto.mnuGuardarComo.PerformClick()
