@@ -224,8 +224,8 @@ Public Partial Class frmHijoDatos
         'mnuHerramientas
         '
         Me.mnuHerramientas.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEstadistica, Me.mnuGuion3, Me.mnuGrafico, Me.mnuGuion5})
-        Me.mnuHerramientas.MergeAction = System.Windows.Forms.MergeAction.MatchOnly
-        Me.mnuHerramientas.MergeIndex = 0
+        Me.mnuHerramientas.MergeAction = System.Windows.Forms.MergeAction.Insert
+        Me.mnuHerramientas.MergeIndex = 3
         Me.mnuHerramientas.Name = "mnuHerramientas"
         Me.mnuHerramientas.Size = New System.Drawing.Size(83, 20)
         Me.mnuHerramientas.Text = "&Herramientas"
