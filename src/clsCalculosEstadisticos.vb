@@ -483,6 +483,7 @@ Public Class clsCalculosEstadisticos
         Dim dblTemp_2 As Double
         Dim dblTemp_3 As Double
         Dim dblTemp_5 As Double
+        Dim dblValores() As Double
         Dim indice_fila As Integer
 
         'Se controla el número de series de datos seleccionadas
@@ -527,8 +528,10 @@ Public Class clsCalculosEstadisticos
         'Se pasa a calcular la media aritmética
         dblMedia = 0.0
         ' n ≥ 3 is guaranteed here, so the division after this loop cannot be by zero.
+        ReDim dblValores(intNumeroDatos - 1)
         For indice_fila = 0 To intNumeroDatos - 1
-            dblMedia = dblMedia + frmDatos.AxF1Book.NumberRC(indice_inf_fila + indice_fila, indice_columna)
+            dblValores(indice_fila) = frmDatos.AxF1Book.NumberRC(indice_inf_fila + indice_fila, indice_columna)
+            dblMedia = dblMedia + dblValores(indice_fila)
         Next indice_fila
         dblMedia = dblMedia / intNumeroDatos
 
@@ -549,12 +552,13 @@ Public Class clsCalculosEstadisticos
 
         'Se calcula la mediana, para tal cálculo se queda a la izquierda para aquellos valores
         'del número de tendencia central con decimales. Para los que su valor se encuentre
-        'entre los dos valores estadísticos se calcula la media de éstos
+        'entre los dos valores estadísticos se calcula la media de éstos, con los datos ordenados
+        Array.Sort(dblValores)
         If intNumeroDatos Mod 2 <> 0 Then
-            dblMediana = frmDatos.AxF1Book.NumberRC(CInt(indice_inf_fila + (intNumeroDatos + 1) / 2 - 1), indice_columna)
+            dblMediana = dblValores(CInt((intNumeroDatos + 1) / 2 - 1))
         Else
-            dblMediana = frmDatos.AxF1Book.NumberRC(CInt(indice_inf_fila + intNumeroDatos / 2 - 1), indice_columna)
-            dblMediana = dblMediana + frmDatos.AxF1Book.NumberRC(CInt(indice_inf_fila + intNumeroDatos / 2), indice_columna)
+            dblMediana = dblValores(CInt(intNumeroDatos / 2 - 1))
+            dblMediana = dblMediana + dblValores(CInt(intNumeroDatos / 2))
             dblMediana = dblMediana / 2
         End If
 
@@ -946,7 +950,7 @@ Public Class clsCalculosEstadisticos
     End Function
 
     ''' <summary>
-    ''' G = max|x - mean| / s, where s uses divisor n. The critical value takes the t quantile at P
+    ''' G = max|x - mean| / s, where s uses divisor n - 1. The critical value takes the t quantile at P
     ''' = alfa/(2n) with n - 2 degrees of freedom, then computes (n - 1)/√n · √(t²/(t² + n - 2)).
     ''' For example, alfa 0.05 and n = 10 give P = 0.0025 and df 8.
     ''' </summary>
@@ -1023,8 +1027,7 @@ Public Class clsCalculosEstadisticos
             'Se buscan los valores máximos y mínimos de la tabla
             If dblTemp_3 > dblTemp Then dblTemp = dblTemp_3
         Next indice_fila
-        dblTemp_2 = (1 / intNumeroDatos) * dblTemp_2
-        ' The divisor is n, so this is the population form of the deviation.
+        dblTemp_2 = (1 / (intNumeroDatos - 1)) * dblTemp_2
         dblDesviacionTipica = Math.Sqrt(dblTemp_2)
 
         'Se calcula el cociente G
@@ -1048,7 +1051,7 @@ Public Class clsCalculosEstadisticos
     End Function
 
     ''' <summary>
-    ''' t = (mean - target)/(s/√n), with s using divisor n. The critical value is the t quantile at
+    ''' t = (mean - target)/(s/√n), with s using divisor n - 1. The critical value is the t quantile at
     ''' P = 1 - alfa/2 with n - 1 degrees of freedom; for example, alfa 0.05 and n = 12 give P =
     ''' 0.975 and df 11.
     ''' </summary>
@@ -1121,7 +1124,7 @@ Public Class clsCalculosEstadisticos
             dblTemp_2 = dblTemp_2 + dblDatos ^ 2
         Next indice_fila
         'Se calcula la varianza corregida y la desviación o cuasidesviación típica
-        dblTemp_3 = (1 / intNumeroDatos) * dblTemp_2
+        dblTemp_3 = (1 / (intNumeroDatos - 1)) * dblTemp_2
         dblDesviacionTipica = Math.Sqrt(dblTemp_3)
 
         'Se calcula la t
@@ -1238,7 +1241,7 @@ Public Class clsCalculosEstadisticos
         resDatos = New udtResuldadoCalculos
         clsCalculos = New clsCalculosEstadisticos
         resDatos = clsCalculos.udtDistribuciontStudent(2, 1 - dblAlfa / 2, _
-                                                       0, intNumeroDatosX + intNumeroDatosY - 1, clsError)
+                                                       0, intNumeroDatosX + intNumeroDatosY - 2, clsError)
         'Se obtiene el valor de la t de Student
         dblValorCritico = resDatos.T
 
@@ -1472,14 +1475,14 @@ Public Class clsCalculosEstadisticos
         ' The lower and upper quantiles are taken at alfa/2 and 1 - alfa/2 with k - 1 numerator
         ' degrees of freedom, and resDatos is overwritten between the two calls.
         resDatos = clsCalculos.udtDistribucionFSnedecor(2, dblAlfa / 2, _
-                                                       0, dblTemp_4 - 1, dblTemp_2 - dblTemp_4 - 1, clsError)
+                                                       0, dblTemp_4 - 1, dblTemp_2 - dblTemp_4, clsError)
         'Se obtiene el valor de la F de Snedecor
         dblValorCriticoA = resDatos.F
 
         'Se calcula el valor crítico
         'Necesito calcular la F
         resDatos = clsCalculos.udtDistribucionFSnedecor(2, 1 - dblAlfa / 2, _
-                                                       0, dblTemp_4 - 1, dblTemp_2 - dblTemp_4 - 1, clsError)
+                                                       0, dblTemp_4 - 1, dblTemp_2 - dblTemp_4, clsError)
         'Se obtiene el valor de la F de Snedecor
         dblValorCriticoB = resDatos.F
 
