@@ -85,4 +85,24 @@ Public Module modAyudaPruebas
     Private Function fntElementosMenu(ByVal itmsMenu As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
         Return itmsMenu.Cast(Of ToolStripItem).SelectMany(Function(i) If(TypeOf i Is ToolStripMenuItem, fntElementosMenu(CType(i, ToolStripMenuItem).DropDownItems).Concat({i}), {i}))
     End Function
+
+    Public Function grdHoja(ByVal frm As frmHijoDatos) As DataGridView
+        Return CType(CType(frm.AxF1Book.Controls(0), TabControl).SelectedTab.Controls(0), DataGridView)
+    End Function
+
+    ''' <summary>
+    ''' Selecciona bloques como el usuario con Ctrl y el ratón; cada uno {columna, fila inicial,
+    ''' columna final, fila final}.
+    ''' </summary>
+    Public Sub subSelecciona(ByVal frm As frmHijoDatos, ByVal ParamArray intBloques()() As Integer)
+        Dim grd As DataGridView = grdHoja(frm)
+        grd.ClearSelection()
+        For Each intBloque() As Integer In intBloques
+            For intColumna As Integer = intBloque(0) To intBloque(2)
+                For intFila As Integer = intBloque(1) To intBloque(3)
+                    grd(intColumna - 1, intFila - 1).Selected = True
+                Next
+            Next
+        Next
+    End Sub
 End Module

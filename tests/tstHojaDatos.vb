@@ -31,10 +31,6 @@ Public Class tstHojaDatos
         Return CType(frmArrancaPrincipal().ActiveMdiChild, frmHijoDatos)
     End Function
 
-    Private Shared Function grdHoja(ByVal frm As frmHijoDatos) As DataGridView
-        Return CType(CType(frm.AxF1Book.Controls(0), TabControl).SelectedTab.Controls(0), DataGridView)
-    End Function
-
     ''' <summary>
     ''' Escribe en las celdas desde (fila, columna) hacia abajo como lo hace el usuario.
     ''' </summary>
@@ -45,22 +41,6 @@ Public Class tstHojaDatos
             grd.BeginEdit(True)
             grd.EditingControl.Text = strTextos(intContador)
             grd.EndEdit()
-        Next
-    End Sub
-
-    ''' <summary>
-    ''' Selecciona bloques como el usuario con Ctrl y el ratón; cada uno {columna, fila inicial,
-    ''' columna final, fila final}.
-    ''' </summary>
-    Private Shared Sub subSelecciona(ByVal frm As frmHijoDatos, ByVal ParamArray intBloques()() As Integer)
-        Dim grd As DataGridView = grdHoja(frm)
-        grd.ClearSelection()
-        For Each intBloque() As Integer In intBloques
-            For intColumna As Integer = intBloque(0) To intBloque(2)
-                For intFila As Integer = intBloque(1) To intBloque(3)
-                    grd(intColumna - 1, intFila - 1).Selected = True
-                Next
-            Next
         Next
     End Sub
 
