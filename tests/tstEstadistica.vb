@@ -62,14 +62,9 @@ Public Class tstEstadistica
     <InlineData("abc", "en el campo: s:")>
     <InlineData("-1", "udtDistribucionNormal->Parámetro fuera de rango")>
     Public Sub Distribuciones_EntradaErronea_MuestraElError(ByVal strDesviacion As String, ByVal strMensaje As String)
-        Dim strMensajes As String = ""
-
-        subContestaDialogo(Of frmError)(Sub(frm)
-                                            strMensajes = frm.Controls(0).Text
-                                            frm.Close()
-                                        End Sub)
+        lstErroresMostrados.Clear()
         strCalculaDistribucion(2, 0, "1", "0", strDesviacion)
-        Assert.Contains(strMensaje, strMensajes)
+        Assert.Contains(strMensaje, lstErroresMostrados.Single)
     End Sub
 
 #End Region
@@ -241,14 +236,9 @@ Public Class tstEstadistica
     <InlineData("mnuContrasteCociente", 1, 8, "Sólo se permite la selección de dos columnas de datos")>
     <InlineData("mnuDisenoUnifactorial", 1, 8, "Se deben seleccionar dos series de datos como mínimo")>
     Public Sub Analisis_SeleccionErronea_MuestraSuMensaje(ByVal strMenu As String, ByVal intColumnaFinal As Integer, ByVal intFilaFinal As Integer, ByVal strMensaje As String)
-        Dim strMensajes As String = ""
-
-        subContestaDialogo(Of frmError)(Sub(frm)
-                                            strMensajes = frm.Controls(0).Text
-                                            frm.Close()
-                                        End Sub)
+        lstErroresMostrados.Clear()
         CType(fntMenu(frmHojaConDatos({1, 1, intColumnaFinal, intFilaFinal}), strMenu), ToolStripMenuItem).PerformClick()
-        Assert.Contains(strMensaje, strMensajes)
+        Assert.Contains(strMensaje, lstErroresMostrados.Single)
         Assert.Null(fntFormularioAbierto(Of frmResultadosEstadisticos)())
         subCierraVentanas()
     End Sub
