@@ -96,7 +96,7 @@ Public Class tstEstadistica
     End Function
 
     Private Shared Sub subCierraVentanas()
-        For Each frm As Form In Application.OpenForms.OfType(Of frmHijoDatos).ToArray
+        For Each frm As Form In frmArrancaPrincipal().MdiChildren
             frm.Close()
         Next
     End Sub
@@ -134,6 +134,37 @@ Public Class tstEstadistica
         CType(fntMenu(frmHojaConDatos({1, 1, 1, 8}), "mnuContrasteMedia"), ToolStripMenuItem).PerformClick()
         Assert.Equal({"5.00000", "2.13809", "1.32288"}, {strResultado(2, 3, 3), strResultado(2, 4, 3), strResultado(2, 5, 3)})
         Assert.Equal("Se acepta H0 al nivel del 5%", strResultado(2, 7, 2))
+        subCierraVentanas()
+    End Sub
+
+    ' Histograma desde el menú con 4 intervalos en el InputBox: tabla de frecuencias y gráfico.
+    <Fact> Public Sub Histograma_PorElMenu_AbreResultadosYGrafico()
+        subContestaDialogo(Of Form)(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "Histograma"),
+            Sub(frm)
+                frm.Controls.OfType(Of TextBox).First.Text = "4"
+                CType(frm.AcceptButton, Button).PerformClick()
+            End Sub)
+        CType(fntMenu(frmHojaConDatos({1, 1, 1, 8}), "mnuHistogramas"), ToolStripMenuItem).PerformClick()
+        Assert.Equal({"4", "8", "[3.75,5.5)", "5"}, {strResultado(2, 3, 4), strResultado(2, 4, 4), strResultado(2, 8, 3), strResultado(2, 8, 4)})
+        Assert.NotNull(fntFormularioAbierto(Of frmHijoGraficosEstaticos)())
+        subCierraVentanas()
+    End Sub
+
+    ' Cada análisis desde su menú abre su ventana de resultados con el valor junto a su etiqueta
+    ' (A y B: medias 5 y 5,25, cuasivarianzas 32/7 y 8,5).
+    <Theory>
+    <InlineData("mnuCuantil", 6, 1, 6, 3, 4, 2, "Pendiente:", "1.03367")>
+    <InlineData("mnuRegresionLinealSimple", 4, 1, 5, 5, 6, 2, "Pendiente:", "0.6")>
+    <InlineData("mnuConstrasteGrubbs", 1, 1, 1, 8, 4, 2, "Estadístico G:", "1.87083")>
+    <InlineData("mnuContrasteDiferencia", 1, 1, 2, 8, 5, 2, "Diferencia de medias:", "-0.25000")>
+    <InlineData("mnuContrasteCociente", 1, 1, 2, 8, 5, 2, "Estadístico F:", "0.53782")>
+    <InlineData("mnuDisenoUnifactorial", 1, 1, 3, 8, 4, 4, "Estadístico F:", "0.90795")>
+    <InlineData("mnuDisenoBifactorialSinReplicas", 7, 1, 9, 3, 6, 4, "Estadístico F del factor A:", "39.45455")>
+    Public Sub Analisis_PorElMenu_AbreSusResultados(ByVal strMenu As String, ByVal intColumna As Integer, ByVal intFila As Integer, ByVal intColumnaFinal As Integer, ByVal intFilaFinal As Integer, _
+        ByVal intFilaEtiqueta As Integer, ByVal intColumnaEtiqueta As Integer, ByVal strEtiqueta As String, ByVal strValor As String)
+        CType(fntMenu(frmHojaConDatos({intColumna, intFila, intColumnaFinal, intFilaFinal}), strMenu), ToolStripMenuItem).PerformClick()
+        Assert.Equal(strEtiqueta, strResultado(2, intFilaEtiqueta, intColumnaEtiqueta))
+        Assert.StartsWith(strValor, strResultado(2, intFilaEtiqueta, intColumnaEtiqueta + 1))
         subCierraVentanas()
     End Sub
 
