@@ -91,6 +91,17 @@ Public Module modAyudaPruebas
     End Sub
 
     ''' <summary>
+    ''' Contesta strRespuesta en el siguiente InputBox de título strTitulo.
+    ''' </summary>
+    Public Sub subContestaInputBox(ByVal strTitulo As String, ByVal strRespuesta As String)
+        subContestaDialogo(Of Form)(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = strTitulo),
+            Sub(frm)
+                frm.Controls.OfType(Of TextBox).First.Text = strRespuesta
+                CType(frm.AcceptButton, Button).PerformClick()
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Pulsa en frmMensaje el botón que da el resultado pedido.
     ''' </summary>
     Public Sub subContestaMensaje(ByVal udtResultado As DialogResult)
@@ -108,6 +119,21 @@ Public Module modAyudaPruebas
 
     Private Function fntElementosMenu(ByVal itmsMenu As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
         Return itmsMenu.Cast(Of ToolStripItem).SelectMany(Function(i) If(TypeOf i Is ToolStripMenuItem, fntElementosMenu(CType(i, ToolStripMenuItem).DropDownItems).Concat({i}), {i}))
+    End Function
+
+    ''' <summary>
+    ''' Ventana de datos hija de la principal en la carpeta dada, con las columnas dadas desde A1.
+    ''' </summary>
+    Public Function frmHojaConDatos(ByVal strCarpeta As String, ByVal ParamArray dblColumnas()() As Double) As frmHijoDatos
+        Dim frmDatos As New frmHijoDatos("Datos", strCarpeta, enuTipoFichero.gXLS97, False, New clsError)
+        frmDatos.MdiParent = frmArrancaPrincipal()
+        frmDatos.Show()
+        For intColumna As Integer = 0 To dblColumnas.Length - 1
+            For intFila As Integer = 0 To dblColumnas(intColumna).Length - 1
+                grdHoja(frmDatos)(intColumna, intFila).Value = dblColumnas(intColumna)(intFila)
+            Next
+        Next
+        Return frmDatos
     End Function
 
     Public Function grdHoja(ByVal frm As frmHijoDatos) As DataGridView

@@ -82,15 +82,8 @@ Public Class tstEstadistica
     ''' Ventana de datos hija de la principal con los datos de prueba y seleccionados los bloques dados
     ''' como {columna, fila inicial, columna final, fila final}.
     ''' </summary>
-    Private Shared Function frmHojaConDatos(ByVal ParamArray intBloques()() As Integer) As frmHijoDatos
-        Dim frmDatos As New frmHijoDatos("Datos", IO.Path.GetTempPath, enuTipoFichero.gXLS97, False, New clsError)
-        frmDatos.MdiParent = frmArrancaPrincipal()
-        frmDatos.Show()
-        For intColumna As Integer = 0 To _dblDatos.Length - 1
-            For intFila As Integer = 0 To _dblDatos(intColumna).Length - 1
-                grdHoja(frmDatos)(intColumna, intFila).Value = _dblDatos(intColumna)(intFila)
-            Next
-        Next
+    Private Shared Function frmHojaSeleccionada(ByVal ParamArray intBloques()() As Integer) As frmHijoDatos
+        Dim frmDatos As frmHijoDatos = frmHojaConDatos(IO.Path.GetTempPath, _dblDatos)
         subSelecciona(frmDatos, intBloques)
         Return frmDatos
     End Function
@@ -115,7 +108,7 @@ Public Class tstEstadistica
     <Fact> Public Sub ParametrosBasicos_PorElMenu_AbreSusResultados()
         Dim strEsperados() As String = {"8", "5", "4.5", "4", "2", "4.571428", "2.138089", "0.4", "0.65625", "-0.21875"}
 
-        CType(fntMenu(frmHojaConDatos({1, 1, 1, 8}), "mnuParaEstaBasicos"), ToolStripMenuItem).PerformClick()
+        CType(fntMenu(frmHojaSeleccionada({1, 1, 1, 8}), "mnuParaEstaBasicos"), ToolStripMenuItem).PerformClick()
         Assert.Equal("9", strResultado(1, 6, 2))
         Assert.Equal("Mediana:", strResultado(2, 5, 2))
         For intFila As Integer = 0 To strEsperados.Length - 1
@@ -126,12 +119,8 @@ Public Class tstEstadistica
 
     ' Contraste sobre la media desde el menú, con µo = 4 en el InputBox: t = (5 - 4)/(s/√8), s = 2,13809.
     <Fact> Public Sub ContrasteMedia_PorElMenu_PreguntaLaMediaObjetivo()
-        subContestaDialogo(Of Form)(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "Contraste sobre la media"),
-            Sub(frm)
-                frm.Controls.OfType(Of TextBox).First.Text = "4"
-                CType(frm.AcceptButton, Button).PerformClick()
-            End Sub)
-        CType(fntMenu(frmHojaConDatos({1, 1, 1, 8}), "mnuContrasteMedia"), ToolStripMenuItem).PerformClick()
+        subContestaInputBox("Contraste sobre la media", "4")
+        CType(fntMenu(frmHojaSeleccionada({1, 1, 1, 8}), "mnuContrasteMedia"), ToolStripMenuItem).PerformClick()
         Assert.Equal({"5.00000", "2.13809", "1.32288"}, {strResultado(2, 3, 3), strResultado(2, 4, 3), strResultado(2, 5, 3)})
         Assert.Equal("Se acepta H0 al nivel del 5%", strResultado(2, 7, 2))
         subCierraVentanas()
@@ -139,12 +128,8 @@ Public Class tstEstadistica
 
     ' Histograma desde el menú con 4 intervalos en el InputBox: tabla de frecuencias y gráfico.
     <Fact> Public Sub Histograma_PorElMenu_AbreResultadosYGrafico()
-        subContestaDialogo(Of Form)(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "Histograma"),
-            Sub(frm)
-                frm.Controls.OfType(Of TextBox).First.Text = "4"
-                CType(frm.AcceptButton, Button).PerformClick()
-            End Sub)
-        CType(fntMenu(frmHojaConDatos({1, 1, 1, 8}), "mnuHistogramas"), ToolStripMenuItem).PerformClick()
+        subContestaInputBox("Histograma", "4")
+        CType(fntMenu(frmHojaSeleccionada({1, 1, 1, 8}), "mnuHistogramas"), ToolStripMenuItem).PerformClick()
         Assert.Equal({"4", "8", "[3.75,5.5)", "5"}, {strResultado(2, 3, 4), strResultado(2, 4, 4), strResultado(2, 8, 3), strResultado(2, 8, 4)})
         Assert.NotNull(fntFormularioAbierto(Of frmHijoGraficosEstaticos)())
         subCierraVentanas()
@@ -162,7 +147,7 @@ Public Class tstEstadistica
     <InlineData("mnuDisenoBifactorialSinReplicas", 7, 1, 9, 3, 6, 4, "Estadístico F del factor A:", "39.45455")>
     Public Sub Analisis_PorElMenu_AbreSusResultados(ByVal strMenu As String, ByVal intColumna As Integer, ByVal intFila As Integer, ByVal intColumnaFinal As Integer, ByVal intFilaFinal As Integer, _
         ByVal intFilaEtiqueta As Integer, ByVal intColumnaEtiqueta As Integer, ByVal strEtiqueta As String, ByVal strValor As String)
-        CType(fntMenu(frmHojaConDatos({intColumna, intFila, intColumnaFinal, intFilaFinal}), strMenu), ToolStripMenuItem).PerformClick()
+        CType(fntMenu(frmHojaSeleccionada({intColumna, intFila, intColumnaFinal, intFilaFinal}), strMenu), ToolStripMenuItem).PerformClick()
         Assert.Equal(strEtiqueta, strResultado(2, intFilaEtiqueta, intColumnaEtiqueta))
         Assert.StartsWith(strValor, strResultado(2, intFilaEtiqueta, intColumnaEtiqueta + 1))
         subCierraVentanas()
@@ -174,7 +159,7 @@ Public Class tstEstadistica
         Dim strIntervalos As String = ""
         Dim strFrecuencias As String = ""
 
-        Assert.False(_clsCalculos.blnHistogramas(frmHojaConDatos({1, 1, 1, 8}), intDatos, 4, strIntervalos, strFrecuencias, _clsError))
+        Assert.False(_clsCalculos.blnHistogramas(frmHojaSeleccionada({1, 1, 1, 8}), intDatos, 4, strIntervalos, strFrecuencias, _clsError))
         Assert.Equal("[2,3.75)~[3.75,5.5)~[5.5,7.25)~[7.25,9]~", strIntervalos)
         Assert.Equal("1~5~1~1~", strFrecuencias)
         subCierraVentanas()
@@ -184,7 +169,7 @@ Public Class tstEstadistica
     <Fact> Public Sub DiagramaCuantil_AjustaLaRectaALosCuantilesNormales()
         Dim dblValores(2), dblCuantil(2), dblMediaX, dblMediaY, dblA, dblB, dblR As Double
 
-        Assert.False(_clsCalculos.blnCuantil(frmHojaConDatos({6, 1, 6, 3}), 3, dblMediaX, dblMediaY, dblA, dblB, dblValores, dblCuantil, dblR, _clsError))
+        Assert.False(_clsCalculos.blnCuantil(frmHojaSeleccionada({6, 1, 6, 3}), 3, dblMediaX, dblMediaY, dblA, dblB, dblValores, dblCuantil, dblR, _clsError))
         Assert.Equal({1.0, 2.0, 3.0}, dblValores)
         Assert.Equal(0.96742, dblCuantil(2), 5)
         Assert.Equal({1.03368, 2, 1}, {Math.Round(dblA, 5), Math.Round(dblB, 5), Math.Round(dblR, 5)})
@@ -196,7 +181,7 @@ Public Class tstEstadistica
         Dim intDatos As Integer
         Dim dblMinimo, dblMaximo, dblMediaX, dblMediaY, dblA, dblB, dblVarianza, dblR As Double
 
-        Assert.False(_clsCalculos.blnRegresionLinealSimple(frmHojaConDatos({4, 1, 5, 5}), intDatos, dblMinimo, dblMaximo, dblMediaX, dblMediaY, dblA, dblB, dblVarianza, dblR, _clsError))
+        Assert.False(_clsCalculos.blnRegresionLinealSimple(frmHojaSeleccionada({4, 1, 5, 5}), intDatos, dblMinimo, dblMaximo, dblMediaX, dblMediaY, dblA, dblB, dblVarianza, dblR, _clsError))
         Assert.Equal({5, 1, 5, 3, 4}, {intDatos, dblMinimo, dblMaximo, dblMediaX, dblMediaY})
         Assert.Equal({0.6, 2.2, 0.8, 0.774597}, {Math.Round(dblA, 6), Math.Round(dblB, 6), Math.Round(dblVarianza, 6), Math.Round(dblR, 6)})
         subCierraVentanas()
@@ -207,7 +192,7 @@ Public Class tstEstadistica
         Dim intDatos As Integer
         Dim dblG, dblCritico, dblS As Double
 
-        Assert.False(_clsCalculos.blnContrasteGrubbs(frmHojaConDatos({1, 1, 1, 8}), intDatos, 0.05, dblG, dblCritico, dblS, _clsError))
+        Assert.False(_clsCalculos.blnContrasteGrubbs(frmHojaSeleccionada({1, 1, 1, 8}), intDatos, 0.05, dblG, dblCritico, dblS, _clsError))
         Assert.Equal(1.87083, dblG, 5)
         Assert.Equal(2.1266, dblCritico, 4)
         subCierraVentanas()
@@ -218,7 +203,7 @@ Public Class tstEstadistica
         Dim intDatosX, intDatosY As Integer
         Dim dblMediaX, dblMediaY, dblT, dblCritico As Double
 
-        Assert.False(_clsCalculos.blnConstrasteDiferencias(frmHojaConDatos({1, 1, 1, 8}, {3, 1, 3, 8}), intDatosX, intDatosY, 0.05, dblMediaX, dblMediaY, dblT, dblCritico, _clsError))
+        Assert.False(_clsCalculos.blnConstrasteDiferencias(frmHojaSeleccionada({1, 1, 1, 8}, {3, 1, 3, 8}), intDatosX, intDatosY, 0.05, dblMediaX, dblMediaY, dblT, dblCritico, _clsError))
         Assert.Equal({5, 6.5, -1.44914, 2.14479}, {dblMediaX, dblMediaY, Math.Round(dblT, 5), Math.Round(dblCritico, 5)})
         subCierraVentanas()
     End Sub
@@ -228,7 +213,7 @@ Public Class tstEstadistica
         Dim intDatosX, intDatosY As Integer
         Dim dblVarianzaX, dblVarianzaY, dblF, dblCriticoA, dblCriticoB As Double
 
-        Assert.False(_clsCalculos.blnConstrasteCociente(frmHojaConDatos({1, 1, 1, 8}, {3, 1, 3, 8}), intDatosX, intDatosY, 0.05, dblVarianzaX, dblVarianzaY, dblF, dblCriticoA, dblCriticoB, _clsError))
+        Assert.False(_clsCalculos.blnConstrasteCociente(frmHojaSeleccionada({1, 1, 1, 8}, {3, 1, 3, 8}), intDatosX, intDatosY, 0.05, dblVarianzaX, dblVarianzaY, dblF, dblCriticoA, dblCriticoB, _clsError))
         Assert.Equal({4.571429, 4, 1.142857, 0.2002, 4.994909}, {Math.Round(dblVarianzaX, 6), dblVarianzaY, Math.Round(dblF, 6), Math.Round(dblCriticoA, 4), Math.Round(dblCriticoB, 6)})
         subCierraVentanas()
     End Sub
@@ -240,7 +225,7 @@ Public Class tstEstadistica
         Dim dblMedias() As Double = {}
         Dim dblVarianza, dblF, dblCriticoA, dblCriticoB As Double
 
-        Assert.False(_clsCalculos.blnDisenoUnifactorial(frmHojaConDatos({1, 1, 3, 8}), 0.05, udtSeries, dblMedias, dblVarianza, dblF, dblCriticoA, dblCriticoB, _clsError))
+        Assert.False(_clsCalculos.blnDisenoUnifactorial(frmHojaSeleccionada({1, 1, 3, 8}), 0.05, udtSeries, dblMedias, dblVarianza, dblF, dblCriticoA, dblCriticoB, _clsError))
         Assert.Equal({5, 5.25, 6.5, 0}, dblMedias)
         Assert.Equal({5.690476, 0.90795, 4.41992}, {Math.Round(dblVarianza, 6), Math.Round(dblF, 5), Math.Round(dblCriticoB, 5)})
         subCierraVentanas()
@@ -254,7 +239,7 @@ Public Class tstEstadistica
         Dim dblB() As Double = {}
         Dim dblVarianza, dblFA, dblCriticoAA, dblCriticoAB, dblFB, dblCriticoBA, dblCriticoBB As Double
 
-        Assert.False(_clsCalculos.blnDisenoBifactorialSinReplicas(frmHojaConDatos({7, 1, 9, 3}), 0.05, udtSeries, dblA, dblB, dblVarianza, dblFA, dblCriticoAA, dblCriticoAB, dblFB, dblCriticoBA, dblCriticoBB, _clsError))
+        Assert.False(_clsCalculos.blnDisenoBifactorialSinReplicas(frmHojaSeleccionada({7, 1, 9, 3}), 0.05, udtSeries, dblA, dblB, dblVarianza, dblFA, dblCriticoAA, dblCriticoAB, dblFB, dblCriticoBA, dblCriticoBB, _clsError))
         Assert.Equal({-2.8889, 0.1111, 2.7778, -0.8889, 0.1111, 0.7778}, dblA.Concat(dblB).Select(Function(d) Math.Round(d, 4)))
         Assert.Equal({0.6111, 39.4545, 3.4545, 10.6491}, {Math.Round(dblVarianza, 4), Math.Round(dblFA, 4), Math.Round(dblFB, 4), Math.Round(dblCriticoBB, 4)})
         subCierraVentanas()
@@ -268,7 +253,7 @@ Public Class tstEstadistica
     <InlineData("mnuDisenoUnifactorial", 1, 8, "Se deben seleccionar dos series de datos como mínimo")>
     Public Sub Analisis_SeleccionErronea_MuestraSuMensaje(ByVal strMenu As String, ByVal intColumnaFinal As Integer, ByVal intFilaFinal As Integer, ByVal strMensaje As String)
         lstErroresMostrados.Clear()
-        CType(fntMenu(frmHojaConDatos({1, 1, intColumnaFinal, intFilaFinal}), strMenu), ToolStripMenuItem).PerformClick()
+        CType(fntMenu(frmHojaSeleccionada({1, 1, intColumnaFinal, intFilaFinal}), strMenu), ToolStripMenuItem).PerformClick()
         Assert.Contains(strMensaje, lstErroresMostrados.Single)
         Assert.Null(fntFormularioAbierto(Of frmResultadosEstadisticos)())
         subCierraVentanas()
@@ -279,7 +264,7 @@ Public Class tstEstadistica
         Dim udtSeries() As frmHijoDatos.udtSerieDatos = {}
         Dim dblNada() As Double = {}
 
-        Assert.True(_clsCalculos.blnDisenoBifactorialSinReplicas(frmHojaConDatos({4, 1, 4, 5}, {6, 1, 6, 3}), 0.05, udtSeries, dblNada, dblNada, 0, 0, 0, 0, 0, 0, 0, _clsError))
+        Assert.True(_clsCalculos.blnDisenoBifactorialSinReplicas(frmHojaSeleccionada({4, 1, 4, 5}, {6, 1, 6, 3}), 0.05, udtSeries, dblNada, dblNada, 0, 0, 0, 0, 0, 0, 0, _clsError))
         Assert.Contains("La matriz de datos no tiene el mismo tamaño en sus filas", _clsError.proMensajes)
         subCierraVentanas()
     End Sub

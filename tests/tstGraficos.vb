@@ -6,21 +6,6 @@ Imports V15_LibClasesVB
 Public Class tstGraficos
     Private Shared ReadOnly _strCarpeta As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath, "tstGraficos" & Now.Ticks)).FullName
 
-    ''' <summary>
-    ''' Ventana de datos hija de la principal con las columnas dadas desde A1.
-    ''' </summary>
-    Private Shared Function frmHojaConDatos(ByVal ParamArray dblColumnas()() As Double) As frmHijoDatos
-        Dim frmDatos As New frmHijoDatos("Datos", _strCarpeta, enuTipoFichero.gXLS97, False, New clsError)
-        frmDatos.MdiParent = frmArrancaPrincipal()
-        frmDatos.Show()
-        For intColumna As Integer = 0 To dblColumnas.Length - 1
-            For intFila As Integer = 0 To dblColumnas(intColumna).Length - 1
-                grdHoja(frmDatos)(intColumna, intFila).Value = dblColumnas(intColumna)(intFila)
-            Next
-        Next
-        Return frmDatos
-    End Function
-
     Private Shared Sub subCierraSinGuardar(ByVal frmDatos As frmHijoDatos)
         subContestaMensaje(DialogResult.No)
         frmDatos.Close()
@@ -32,7 +17,7 @@ Public Class tstGraficos
     ''' que luego se cierra: la primera columna es X y cada otra un trazo.
     ''' </summary>
     Private Shared Function frmGrafico(ByVal ParamArray dblColumnas()() As Double) As frmHijoGraficosEstaticos
-        Dim frmDatos As frmHijoDatos = frmHojaConDatos(dblColumnas)
+        Dim frmDatos As frmHijoDatos = frmHojaConDatos(_strCarpeta, dblColumnas)
         subSelecciona(frmDatos, {1, 1, dblColumnas.Length, dblColumnas(0).Length})
         subContestaDialogo(Of frmAsistenteGraficoEstatico)(Sub(frm) frm.cmdAceptar.PerformClick())
         subPulsaBarra(frmDatos.cmdtsbGrafico)
@@ -96,7 +81,7 @@ Public Class tstGraficos
     ''' da un trazo por cada columna tras la de X.
     ''' </summary>
     <Fact> Public Sub Asistente_UnaColumnaDaErrorYCadaOtraEsUnTrazo()
-        Dim frmDatos As frmHijoDatos = frmHojaConDatos({1, 2}, {3, 4})
+        Dim frmDatos As frmHijoDatos = frmHojaConDatos(_strCarpeta, {1, 2}, {3, 4})
         lstErroresMostrados.Clear()
         subSelecciona(frmDatos, {2, 1, 2, 2})
         fntMenu(frmDatos, "mnuGrafico").PerformClick()
