@@ -13,6 +13,7 @@ Public Class tstDeriva
                     lviPlantilla.Selected = (lviPlantilla.IndentCount = enuTipoDocumentoPlantilla.gDocumentoGeneticaDrift)
                 Next
                 frm.txtNombreFichero.Text = "Deriva"
+                frm.cboUbicacion.Text = IO.Path.GetTempPath
                 frm.cmdAceptar.PerformClick()
             End Sub)
         frmPrincipal.mnuArcNuevo.PerformClick()

@@ -10,6 +10,7 @@ Public Class tstTexto
     Public Sub Dispose() Implements IDisposable.Dispose
         subCancelaContestaciones()
         gblnSalidaAplicacion = False
+        gfrmBusquedaReemplazosTexto?.Hide()
     End Sub
 
     Private Function frmNuevoTexto(ByVal strTexto As String) As frmHijoTexto
