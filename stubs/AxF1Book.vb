@@ -368,6 +368,7 @@ Namespace AxTTF160
 
         Public Sub FilePrintPreview()
             Using dlgVista As New PrintPreviewDialog With {.Document = prnDocumento}
+                V15_LibClasesVB.modModuloGeneral.subActivaImprimirVistaPreliminar(dlgVista)
                 dlgVista.ShowDialog()
             End Using
         End Sub

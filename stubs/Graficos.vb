@@ -470,6 +470,7 @@ Namespace V15_LibClasesVB
         End Sub
         Public Sub subImprimeVistaPreliminar(ByRef clsError As clsError)
             Using dlgVista As New PrintPreviewDialog With {.Document = _pdcDocumento}
+                V15_LibClasesVB.modModuloGeneral.subActivaImprimirVistaPreliminar(dlgVista)
                 dlgVista.ShowDialog()
             End Using
         End Sub

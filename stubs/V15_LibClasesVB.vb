@@ -262,6 +262,21 @@ Namespace V15_LibClasesVB
             End If
         End Sub
 
+        ''' <summary>
+        ''' El botón de imprimir de la vista preliminar de Mono (el primero de su ToolBar) no imprime nada:
+        ''' aquí imprime el documento de la vista.
+        ''' </summary>
+        Friend Sub subActivaImprimirVistaPreliminar(ByVal dlgVista As PrintPreviewDialog)
+            For Each tlbVista As ToolBar In dlgVista.Controls.OfType(Of ToolBar)()
+                AddHandler tlbVista.ButtonClick, Sub(sender, e)
+                                                     If tlbVista.Buttons.IndexOf(e.Button) = 0 Then
+                                                         dlgVista.Document.PrintController = New StandardPrintController
+                                                         dlgVista.Document.Print()
+                                                     End If
+                                                 End Sub
+            Next
+        End Sub
+
         Public Function fntLeeParametroFicheroINI(ByVal strSeccion As String, ByVal strClave As String, ByVal strFichero As String) As String
             Dim strSeccionActual As String = ""
             For Each strLinea As String In File.ReadAllLines(strFichero)

@@ -133,6 +133,9 @@ Public Class tstGraficos
         subContestaDialogo(Of PrintPreviewDialog)(Function() Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault(Function(frm) frm.Visible),
                                                   Sub(frm)
                                                       pdcVista = frm.Document
+                                                      Dim tlbVista As ToolBar = frm.Controls.OfType(Of ToolBar).First
+                                                      GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                                                          .Invoke(tlbVista, {New ToolBarButtonClickEventArgs(tlbVista.Buttons(0))})
                                                       frm.Close()
                                                   End Sub)
         subPulsaBarra(frmHijo.cmdtsbVistaPreliminar)
@@ -143,10 +146,10 @@ Public Class tstGraficos
         subContestaDialogoComun()
         frmHijo.mnuImprimir1.PerformClick()
         Dim dtmLimite As Date = Now.AddSeconds(30)
-        Do While IO.Directory.GetFiles(strCarpetaPdf).Length < intPdfs + 2 And Now < dtmLimite
+        Do While IO.Directory.GetFiles(strCarpetaPdf).Length < intPdfs + 3 And Now < dtmLimite
             Threading.Thread.Sleep(200)
         Loop
-        Assert.Equal(intPdfs + 2, IO.Directory.GetFiles(strCarpetaPdf).Length)
+        Assert.Equal(intPdfs + 3, IO.Directory.GetFiles(strCarpetaPdf).Length)
         frmHijo.Close()
     End Sub
 
