@@ -155,4 +155,20 @@ Public Module modAyudaPruebas
             Next
         Next
     End Sub
+
+    ''' <summary>
+    ''' Pulsa un botón de la barra de herramientas (en Mono PerformClick no llega a ItemClicked).
+    ''' </summary>
+    Public Sub subPulsaBarra(ByVal tsbBoton As ToolStripItem)
+        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tsbBoton.Owner, {New ToolStripItemClickedEventArgs(tsbBoton)})
+    End Sub
+
+    ''' <summary>
+    ''' Pulsa el botón de imprimir (el primero de la ToolBar) de la vista preliminar de Mono.
+    ''' </summary>
+    Public Sub subPulsaImprimirVistaPreliminar(ByVal dlgVista As PrintPreviewDialog)
+        Dim tlbVista As ToolBar = dlgVista.Controls.OfType(Of ToolBar).First
+        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(tlbVista, {New ToolBarButtonClickEventArgs(tlbVista.Buttons(0))})
+    End Sub
 End Module

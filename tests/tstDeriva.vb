@@ -64,8 +64,7 @@ Public Class tstDeriva
         ' Se edita n y se ejecuta desde la barra sin dejar la caja; luego se elige la generación.
         frmDeriva.cntn.Focus()
         frmDeriva.cntn.proCajaTexto = "12"
-        ' En Mono PerformClick no llega a ItemClicked.
-        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmDeriva.tsBarraHerramientas, {New ToolStripItemClickedEventArgs(frmDeriva.cmdtsbRun)})
+        subPulsaBarra(frmDeriva.cmdtsbRun)
         Assert.Contains("LINES FIXED FOR (A) ", frmDeriva.lblPrimerosDatos.Text)
         Assert.Contains("Data Generation 1", frmDeriva.lDatosGrafico.Text)
         Assert.EndsWith("Total: 10", frmDeriva.lDatosGrafico.Text)

@@ -44,13 +44,6 @@ Public Class tstGraficos
     End Function
 
     ''' <summary>
-    ''' Pulsa un botón de la barra de herramientas (en Mono PerformClick no llega a ItemClicked).
-    ''' </summary>
-    Private Shared Sub subPulsaBarra(ByVal tsbBoton As ToolStripItem)
-        GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tsbBoton.Owner, {New ToolStripItemClickedEventArgs(tsbBoton)})
-    End Sub
-
-    ''' <summary>
     ''' Un evento del ratón (MouseDown, MouseMove, MouseUp) sobre el panel del gráfico.
     ''' </summary>
     Private Shared Sub subRaton(ByVal frmHijo As frmHijoGraficosEstaticos, ByVal strEvento As String, ByVal intX As Integer, ByVal intY As Integer)
@@ -133,9 +126,7 @@ Public Class tstGraficos
         subContestaDialogo(Of PrintPreviewDialog)(Function() Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault(Function(frm) frm.Visible),
                                                   Sub(frm)
                                                       pdcVista = frm.Document
-                                                      Dim tlbVista As ToolBar = frm.Controls.OfType(Of ToolBar).First
-                                                      GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                                                          .Invoke(tlbVista, {New ToolBarButtonClickEventArgs(tlbVista.Buttons(0))})
+                                                      subPulsaImprimirVistaPreliminar(frm)
                                                       frm.Close()
                                                   End Sub)
         subPulsaBarra(frmHijo.cmdtsbVistaPreliminar)

@@ -113,9 +113,7 @@ Public Class tstTexto
                 dlg.Document.PrintController = ctlVista
                 dlg.Document.Print()
                 intPaginas = ctlVista.GetPreviewPageInfo.Length
-                Dim tlbVista As ToolBar = dlg.Controls.OfType(Of ToolBar).First
-                GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                    .Invoke(tlbVista, {New ToolBarButtonClickEventArgs(tlbVista.Buttons(0))})
+                subPulsaImprimirVistaPreliminar(dlg)
                 dlg.Close()
             End Sub)
         frmTexto.mnuImprimir.PerformClick()
