@@ -661,6 +661,8 @@ Public Class clsCalculosEstadisticos
             'Se calcula el límite superior del intervalo, que, al ser coincidente con el
             'inferior del segundo, se reutiliza el valor para ahorrar tiempo de cálculo
             dblDatos = dblIntervalo + dblLimite_Inf
+            'El último intervalo acaba en el máximo: la suma repetida del ancho puede quedarse corta
+            If indice_Tabla = intNumeroIntervalos - 1 Then dblDatos = dblP_Max
 
             'Se muestran los intervalos en su forma normal. Salvo para el último en cuyo
             'caso la forma es claramente cerrada

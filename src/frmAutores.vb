@@ -33,8 +33,12 @@ Public Class frmAutores
       ' Marks the clicked link visited so it is drawn in the visited colour.
       Me.lnkLocalizaciónWEB.Links.Item(Me.lnkLocalizaciónWEB.Links.IndexOf(e.Link)).Visited = True
       ' LinkData holds the address, which Process.Start hands to the default handler, usually the
-      ' browser.
-      Call Process.Start(e.Link.LinkData.ToString)
+      ' browser. Mono's shell-execute never runs xdg-open for an address, so on Unix it is called.
+      If Environment.OSVersion.Platform = PlatformID.Unix Then
+         Call Process.Start("xdg-open", e.Link.LinkData.ToString)
+      Else
+         Call Process.Start(e.Link.LinkData.ToString)
+      End If
    End Sub
 
 End Class

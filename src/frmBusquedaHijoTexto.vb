@@ -68,11 +68,11 @@ Public Class frmBusquedaHijoTexto
             enuOpciones = RichTextBoxFinds.None
         End If
         If Me.chkMayusculas.Checked = True Then
-            'Coincidir sólo minúsculas
-            enuOpciones = enuOpciones Or RichTextBoxFinds.None
-        Else
             'Sensible a mayúsculas y minúsculas
             enuOpciones = enuOpciones Or RichTextBoxFinds.MatchCase
+        Else
+            'Sin distinguir mayúsculas y minúsculas
+            enuOpciones = enuOpciones Or RichTextBoxFinds.None
         End If
         Return enuOpciones
     End Function
@@ -100,8 +100,8 @@ Public Class frmBusquedaHijoTexto
             ' there is no further match.
             udtParametros.lngUltimaPosicion = frmFormularioTexto.rtfTexto.Find(Me.cboBuscar.Text.ToString, udtParametros.lngUltimaPosicion, frmFormularioTexto.rtfTexto.TextLength, enuOpciones)
             If udtParametros.lngUltimaPosicion = -1 Then
-                'no hay más coincidencias
-                If MsgBox("No hay más coincidencias, ¿desea iniciar la búsqueda?", MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation, "Atención") = MsgBoxResult.Ok Then
+                'no hay más coincidencias; con esta ventana (TopMost) como dueña, la pregunta sale delante
+                If MessageBox.Show(Me, "No hay más coincidencias, ¿desea iniciar la búsqueda?", "Atención", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.OK Then
                     ' Restart from the top and loop again. If the text holds no match at all, the
                     ' prompt repeats until the user cancels.
                     udtParametros.lngUltimaPosicion = 0

@@ -13,6 +13,9 @@ Public Class frmHijoTexto
     Private _strTextoImpreso As String
     Dim _blnCambiaTexto As Boolean
     Private _blnCierraVentana As Boolean = False
+    ' Texto anterior a la última edición (la de Deshacer): se toma al abrir, al guardar y antes de
+    ' cortar, pegar o eliminar.
+    Private _strTextoDeshacer As String = ""
 
 #End Region
 
@@ -69,10 +72,12 @@ Public Class frmHijoTexto
 #Region "Controles Edición"
 
     Private Sub mnuDeshacer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDeshacer.Click
-        rtfTexto.Undo()
+        ' RichTextBox.Undo de Mono borra otro tramo del texto.
+        rtfTexto.Text = _strTextoDeshacer
     End Sub
 
     Private Sub mnuCortar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCortar.Click
+        _strTextoDeshacer = rtfTexto.Text
         rtfTexto.Cut()
     End Sub
 
@@ -83,6 +88,7 @@ Public Class frmHijoTexto
     Private Sub mnuPegar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPegar.Click
         ' The clipboard may be locked or hold data that cannot be pasted. The error is shown
         ' instead of ending the application.
+        _strTextoDeshacer = rtfTexto.Text
         Try
             rtfTexto.Paste()
         Catch ex As Exception
@@ -93,6 +99,7 @@ Public Class frmHijoTexto
 
     Private Sub mnuEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEliminar.Click
         ' With nothing selected this changes no text.
+        _strTextoDeshacer = rtfTexto.Text
         rtfTexto.SelectedText = ""
     End Sub
 
@@ -154,6 +161,7 @@ Public Class frmHijoTexto
                 If TypeOf ctlVista Is ToolBar Then AddHandler CType(ctlVista, ToolBar).ButtonClick, AddressOf subVistaPreliminarImprime
             Next
             If blnAbrir Then rtfTexto.Text = IO.File.ReadAllText(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto, System.Text.Encoding.Default)
+            _strTextoDeshacer = rtfTexto.Text
         Catch ex As Exception
             clsError.subAnadeMensaje(ex)
         End Try
@@ -166,6 +174,7 @@ Public Class frmHijoTexto
         IO.File.WriteAllText(proUbicacionFichero + "\" + proNombreFichero + CONST_EXTENSION_frmHijoTexto.ToLower, rtfTexto.Text, System.Text.Encoding.Default)
         ' Only a save through here clears the flag that triggers the prompt on close.
         _blnCambiaTexto = False
+        _strTextoDeshacer = rtfTexto.Text
     End Sub
 
 #Region "Impresión"

@@ -208,6 +208,8 @@ Public Class frmMDIPrincipal
             gfrmNuevosDocumentos = New frmNuevoDocumento(clsError)
         End If
 
+        ' ShowDialog de Mono no borra el resultado de la vez anterior: cerrar con la X daría OK.
+        gfrmNuevosDocumentos.DialogResult = Windows.Forms.DialogResult.None
         If gfrmNuevosDocumentos.ShowDialog = Windows.Forms.DialogResult.OK Then
             Select Case gfrmNuevosDocumentos.proTipoDocumento
                 Case enuTipoDocumentoPlantilla.gDocumentoTexto

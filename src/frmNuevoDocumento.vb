@@ -134,7 +134,7 @@ Public Class frmNuevoDocumento
                 ' The type is the template's array index cast to the enum, so gudtPlantillas must
                 ' stay in the same order as enuTipoDocumentoPlantilla.
                 _enuTipoDocumento = CType(lvwListadoPlantillas.SelectedItems(0).IndentCount, enuTipoDocumentoPlantilla)
-                If gudtPlantillas(lvwListadoPlantillas.SelectedItems(0).IndentCount).blnNecesitaFichero = False Then
+                If gudtPlantillas(lvwListadoPlantillas.SelectedItems(0).IndentCount).blnNecesitaFichero = True Then
                     If txtNombreFichero.Text = "" Then
                         clsError.subAnadeMensaje("Es necesario rellenar el nombre del fichero")
                         Dim clsFormErrores As New V15_LibClasesVB.frmError

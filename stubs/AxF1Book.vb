@@ -369,13 +369,19 @@ Namespace AxTTF160
         Public Sub FilePrintPreview()
             Using dlgVista As New PrintPreviewDialog With {.Document = prnDocumento}
                 V15_LibClasesVB.modModuloGeneral.subActivaImprimirVistaPreliminar(dlgVista)
+                ' La vista de Mono sólo usa su controlador si el documento no trae el que deja PrintDialog.
+                prnDocumento.PrintController = New StandardPrintController
                 dlgVista.ShowDialog()
             End Using
         End Sub
 
         Public Sub FilePrint(ByVal blnMuestraDialogo As Boolean)
             Using dlgImprimir As New PrintDialog With {.Document = prnDocumento}
-                If Not blnMuestraDialogo OrElse dlgImprimir.ShowDialog() = DialogResult.OK Then prnDocumento.Print()
+                If Not blnMuestraDialogo OrElse dlgImprimir.ShowDialog() = DialogResult.OK Then
+                    ' La vista preliminar de Mono deja en el documento su controlador, que no imprime.
+                    prnDocumento.PrintController = New StandardPrintController
+                    prnDocumento.Print()
+                End If
             End Using
         End Sub
 

@@ -8,7 +8,7 @@ Namespace V10_LibControlesVB
 
         Private WithEvents lblEtiqueta As New Label With {.Dock = DockStyle.Fill, .AutoSize = False}
         Private WithEvents txtCaja As New TextBox With {.Dock = DockStyle.Right}
-        Private ttpAyuda As New ToolTip
+        Private ttpAyuda As New ToolTip With {.ShowAlways = True}
         Private _intCajaLargoTexto As Integer = 40
 
         Public Sub New()

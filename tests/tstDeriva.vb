@@ -97,6 +97,17 @@ Public Class tstDeriva
         frmDeriva.cntit.proCajaTexto = "5"
         frmDeriva.mnuRun.PerformClick()
         Assert.Equal({"0.99", "2", "2", "5"}, {frmDeriva.cntPo.proCajaTexto, frmDeriva.cntn.proCajaTexto, frmDeriva.cntm.proCajaTexto, frmDeriva.cntit.proCajaTexto})
+
+        ' El aviso del rango sale con el ratón sobre la caja aunque la ventana activa sea la principal.
+        Dim udtCampo As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        Dim ttpAyuda As ToolTip = CType(GetType(V10_LibControlesVB.cntTexto).GetField("ttpAyuda", udtCampo).GetValue(frmDeriva.cntm), ToolTip)
+        GetType(Control).GetMethod("OnMouseEnter", udtCampo).Invoke(frmDeriva.cntm.Controls.OfType(Of TextBox).First, {EventArgs.Empty})
+        Dim dtmLimite As Date = Now.AddMilliseconds(ttpAyuda.InitialDelay + 1000)
+        Do While Now < dtmLimite
+            Application.DoEvents()
+        Loop
+        Assert.True(CType(GetType(ToolTip).GetField("tooltip_window", udtCampo).GetValue(ttpAyuda), Control).Visible)
+        Assert.Equal("Valores entre 2 y 130", frmDeriva.cntm.proCajaTextoAyuda)
         frmDeriva.Close()
     End Sub
 End Class

@@ -162,6 +162,14 @@ Public Class tstEstadistica
         Assert.False(_clsCalculos.blnHistogramas(frmHojaSeleccionada({1, 1, 1, 8}), intDatos, 4, strIntervalos, strFrecuencias, _clsError))
         Assert.Equal("[2,3.75)~[3.75,5.5)~[5.5,7.25)~[7.25,9]~", strIntervalos)
         Assert.Equal("1~5~1~1~", strFrecuencias)
+
+        ' 3,8..12,3 en 6 intervalos: la suma repetida del ancho no llega al máximo, que sigue contando.
+        Dim frmDatos As frmHijoDatos = frmHojaConDatos(IO.Path.GetTempPath, New Double() {4.2, 5.1, 3.8, 6.7, 5.5, 4.9, 12.3, 5.0, 4.4, 6.1})
+        subSelecciona(frmDatos, {1, 1, 1, 10})
+        strFrecuencias = ""
+        Assert.False(_clsCalculos.blnHistogramas(frmDatos, intDatos, 6, strIntervalos, strFrecuencias, _clsError))
+        Assert.Equal("6~2~1~0~0~1~", strFrecuencias)
+        Assert.EndsWith(",12.3]~", strIntervalos)
         subCierraVentanas()
     End Sub
 

@@ -151,24 +151,37 @@ Public Class tstHojaDatos
         subCierraSinGuardar(frm)
     End Sub
 
+    ' Imprimir, Vista Preliminar e Imprimir: la vista tiene su página y cada impresión deja un pdf.
     <Fact> Public Sub ConfigurarVistaPreliminarEImprimir_DejanUnPdf()
         Dim frm As frmHijoDatos = frmNuevaHoja("DatosImprimir")
         Dim strCarpetaPdf As String = IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/PDF").FullName
         Dim intPdfs As Integer = IO.Directory.GetFiles(strCarpetaPdf, "*.pdf").Length
-        Dim tsBarra As ToolStrip = CType(frmArrancaPrincipal().Controls.Find("tsBarraHerramientas", True).First(Function(c) CType(c, ToolStrip).Items.ContainsKey("cmdtsbGrafico")), ToolStrip)
 
+        Dim intPaginasVista As Integer = -1
         subEscribe(frm, 1, 1, "Impreso", "3.5")
         subContestaDialogoComun()
         fntMenu(frm, "mnuConfigurarPagina").PerformClick()
-        subContestaDialogo(Of PrintPreviewDialog)(Sub(dlg) dlg.Close())
-        tsBarra.Items("cmdtsbVistaPreliminar").PerformClick()
+        subContestaDialogoComun()
+        fntMenu(frm, "mnuImprimir").PerformClick()
+        subContestaDialogo(Of PrintPreviewDialog)(
+            Sub(dlg)
+                Dim fldPaginas As Reflection.FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                Dim dtmVista As Date = Now.AddSeconds(10)
+                Do While fldPaginas.GetValue(dlg.PrintPreviewControl) Is Nothing AndAlso Now < dtmVista
+                    Application.DoEvents()
+                Loop
+                intPaginasVista = CType(fldPaginas.GetValue(dlg.PrintPreviewControl), Drawing.Printing.PreviewPageInfo()).Length
+                dlg.Close()
+            End Sub)
+        fntMenu(frm, "mnuVistaPreliminar").PerformClick()
+        Assert.Equal(1, intPaginasVista)
         subContestaDialogoComun()
         fntMenu(frm, "mnuImprimir").PerformClick()
         Dim dtmLimite As Date = Now.AddSeconds(30)
-        Do While IO.Directory.GetFiles(strCarpetaPdf, "*.pdf").Length = intPdfs AndAlso Now < dtmLimite
+        Do While IO.Directory.GetFiles(strCarpetaPdf, "*.pdf").Length < intPdfs + 2 AndAlso Now < dtmLimite
             Threading.Thread.Sleep(200)
         Loop
-        Assert.True(IO.Directory.GetFiles(strCarpetaPdf, "*.pdf").Length > intPdfs)
+        Assert.True(IO.Directory.GetFiles(strCarpetaPdf, "*.pdf").Length >= intPdfs + 2)
         subCierraSinGuardar(frm)
     End Sub
 

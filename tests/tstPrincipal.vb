@@ -56,6 +56,35 @@ Public Class tstPrincipal
         Assert.Equal({"Es necesario seleccionar una plantilla"}, lstErroresMostrados)
     End Sub
 
+    ' Después de un Nuevo aceptado, uno sin nombre da el error y, cerrado con la X, no abre nada.
+    <Fact> Public Sub Nuevo_TextoSinNombreDaElErrorYSigueElDialogo()
+        Dim blnSigueAbierto As Boolean
+        subContestaNuevo(0, strCarpetaNueva())
+        _frmPrincipal.mnuArcNuevo.PerformClick()
+        Dim intHijos As Integer = _frmPrincipal.MdiChildren.Length
+        lstErroresMostrados.Clear()
+        subContestaDialogo(Of frmNuevoDocumento)(
+            Sub(frm)
+                frm.lvwListadoPlantillas.Items.Cast(Of ListViewItem).First(Function(i) i.IndentCount = 0).Selected = True
+                frm.txtNombreFichero.Text = ""
+                frm.cmdAceptar.PerformClick()
+                blnSigueAbierto = frm.Visible
+                frm.Close()
+            End Sub)
+        _frmPrincipal.mnuArcNuevo.PerformClick()
+        Assert.Equal({"Es necesario rellenar el nombre del fichero"}, lstErroresMostrados)
+        Assert.True(blnSigueAbierto)
+        Assert.Equal(intHijos, _frmPrincipal.MdiChildren.Length)
+        subCierraHijos()
+    End Sub
+
+    ' Con la DejaVu Sans, más alta, Mono no dibuja "Nombre Fichero:"; la Tahoma viene de fonts-wine.
+    <Fact> Public Sub NuevoDocumento_LasEtiquetasTienenSuLetraTahoma()
+        Using frm As New frmNuevoDocumento(New clsError)
+            Assert.Equal("Tahoma", frm.lblEtiqueta1.Font.Name)
+        End Using
+    End Sub
+
     <Fact> Public Sub Examinar_DevuelveLaCarpetaElegida()
         Dim strCarpeta As String = Directory.CreateDirectory(Path.Combine(strCarpetaNueva(), "Datos")).FullName
         Dim frmDirectorios As New frmDirectorioFija
@@ -131,14 +160,27 @@ Public Class tstPrincipal
         subCierraHijos()
     End Sub
 
-    <Fact> Public Sub AcercaDe_MuestraAutores()
+    ' El enlace pasa la dirección a xdg-open, que la da al navegador de BROWSER (un guion de prueba).
+    <Fact> Public Sub AcercaDe_MuestraAutoresYElEnlaceLlevaLaDireccion()
+        Dim strCarpeta As String = Directory.CreateDirectory(strCarpetaNueva()).FullName
+        Dim strGuion As String = Path.Combine(strCarpeta, "navegador.sh")
+        File.WriteAllText(strGuion, "#!/bin/sh" & vbLf & "echo ""$1"" > " & strCarpeta & "/direccion" & vbLf)
+        Process.Start("chmod", "+x " & strGuion).WaitForExit()
+        Environment.SetEnvironmentVariable("BROWSER", strGuion)
         Dim blnMostrado As Boolean = False
         subContestaDialogo(Of frmAutores)(Sub(frm)
                                               blnMostrado = True
+                                              GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                                                  .Invoke(frm.lnkLocalizaciónWEB, {New LinkLabelLinkClickedEventArgs(frm.lnkLocalizaciónWEB.Links(0))})
                                               frm.Close()
                                           End Sub)
         _frmPrincipal.mnuAyuAcercaDe.PerformClick()
         Assert.True(blnMostrado)
+        Dim dtmLimite As Date = Now.AddSeconds(10)
+        Do While Not (File.Exists(Path.Combine(strCarpeta, "direccion")) AndAlso File.ReadAllText(Path.Combine(strCarpeta, "direccion")).EndsWith(vbLf)) AndAlso Now < dtmLimite
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.Equal("http://www.simulacion-genetica.example/", File.ReadAllText(Path.Combine(strCarpeta, "direccion")).Trim)
     End Sub
 
     <Fact> Public Sub Salir_CancelarMantieneElPrograma()

@@ -21,9 +21,14 @@ Public Class tstTexto
         Return frmTexto
     End Function
 
+    Private _blnMsgBoxDelante As Boolean
+
     Private Sub subContestaMsgBox(ByVal udtResultado As DialogResult)
         subContestaDialogo(Of Form)(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm"),
-                                    Sub(frm) frm.DialogResult = udtResultado)
+                                    Sub(frm)
+                                        _blnMsgBoxDelante = frm.TopMost
+                                        frm.DialogResult = udtResultado
+                                    End Sub)
     End Sub
 
     <Fact> Public Sub Guardar_CreaLaCarpetaYEscribeElTexto()
@@ -72,11 +77,23 @@ Public Class tstTexto
         frmTexto.Dispose()
     End Sub
 
+    ' Escribir, guardar, seguir escribiendo y Deshacer vuelve al texto guardado.
+    <Fact> Public Sub Deshacer_VuelveAlTextoAnteriorALaUltimaEdicion()
+        Dim frmTexto As frmHijoTexto = frmNuevoTexto("")
+        frmTexto.rtfTexto.Focus()
+        SendKeys.SendWait("uno dos{ENTER}tres")
+        frmTexto.mnuGuardar.PerformClick()
+        SendKeys.SendWait(" cuatro")
+        frmTexto.mnuDeshacer.PerformClick()
+        Assert.Equal("uno dos" & vbLf & "tres", frmTexto.rtfTexto.Text)
+        frmTexto.Dispose()
+    End Sub
+
     <Fact> Public Sub Buscar_SiguienteYReemplazar()
         Dim frmTexto As frmHijoTexto = frmNuevoTexto("Casa casa cas casa")
         frmTexto.mnuBuscar.PerformClick()
         With gfrmBusquedaReemplazosTexto
-            .chkMayusculas.Checked = False
+            .chkMayusculas.Checked = True
             .cboBuscar.Text = "casa"
             .cmdBuscar.PerformClick()
             Assert.Equal(5, frmTexto.rtfTexto.SelectionStart)
@@ -85,19 +102,21 @@ Public Class tstTexto
             subContestaMsgBox(DialogResult.Cancel)
             frmTexto.mnuSiguiente.PerformClick()
             Assert.Equal(14, frmTexto.rtfTexto.SelectionStart)
+            ' La pregunta "No hay más coincidencias" sale delante de la ventana de búsqueda (TopMost).
+            Assert.True(_blnMsgBoxDelante)
 
             frmTexto.mnuReemplazar.PerformClick()
-            .chkMayusculas.Checked = True
+            .chkMayusculas.Checked = False
             .chkCompletas.Checked = True
-            .cboBuscar.Text = "cas"
-            .cboReemplazar.Text = "CAS"
+            .cboBuscar.Text = "CAS"
+            .cboReemplazar.Text = "Cas"
             subContestaMsgBox(DialogResult.OK)
             .cmdBuscar.PerformClick()
             Assert.Equal(10, frmTexto.rtfTexto.SelectionStart)
             subContestaMsgBox(DialogResult.Cancel)
             .cmdReemplazar.PerformClick()
         End With
-        Assert.Equal("Casa casa CAS casa", frmTexto.rtfTexto.Text)
+        Assert.Equal("Casa casa Cas casa", frmTexto.rtfTexto.Text)
         frmTexto.Dispose()
     End Sub
 
