@@ -369,8 +369,6 @@ Namespace AxTTF160
         Public Sub FilePrintPreview()
             Using dlgVista As New PrintPreviewDialog With {.Document = prnDocumento}
                 V15_LibClasesVB.modModuloGeneral.subActivaImprimirVistaPreliminar(dlgVista)
-                ' La vista de Mono sólo usa su controlador si el documento no trae el que deja PrintDialog.
-                prnDocumento.PrintController = New StandardPrintController
                 dlgVista.ShowDialog()
             End Using
         End Sub

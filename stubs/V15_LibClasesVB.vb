@@ -264,9 +264,11 @@ Namespace V15_LibClasesVB
 
         ''' <summary>
         ''' El botón de imprimir de la vista preliminar de Mono (el primero de su ToolBar) no imprime nada:
-        ''' aquí imprime el documento de la vista.
+        ''' aquí imprime el documento de la vista. Además la vista de Mono sólo usa su controlador si el
+        ''' documento no trae el que deja otra vista o PrintDialog, así que se le da uno normal.
         ''' </summary>
         Friend Sub subActivaImprimirVistaPreliminar(ByVal dlgVista As PrintPreviewDialog)
+            dlgVista.Document.PrintController = New StandardPrintController
             For Each tlbVista As ToolBar In dlgVista.Controls.OfType(Of ToolBar)()
                 AddHandler tlbVista.ButtonClick, Sub(sender, e)
                                                      If tlbVista.Buttons.IndexOf(e.Button) = 0 Then

@@ -164,6 +164,18 @@ Public Module modAyudaPruebas
     End Sub
 
     ''' <summary>
+    ''' Espera a que la vista preliminar de Mono genere sus páginas y devuelve cuántas tiene.
+    ''' </summary>
+    Public Function intPaginasVistaPreliminar(ByVal dlgVista As PrintPreviewDialog) As Integer
+        Dim fldPaginas As Reflection.FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim dtmLimite As Date = Now.AddSeconds(10)
+        Do While fldPaginas.GetValue(dlgVista.PrintPreviewControl) Is Nothing AndAlso Now < dtmLimite
+            Application.DoEvents()
+        Loop
+        Return CType(fldPaginas.GetValue(dlgVista.PrintPreviewControl), Drawing.Printing.PreviewPageInfo()).Length
+    End Function
+
+    ''' <summary>
     ''' Pulsa el botón de imprimir (el primero de la ToolBar) de la vista preliminar de Mono.
     ''' </summary>
     Public Sub subPulsaImprimirVistaPreliminar(ByVal dlgVista As PrintPreviewDialog)

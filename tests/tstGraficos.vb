@@ -122,15 +122,24 @@ Public Class tstGraficos
         Dim strCarpetaPdf As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "/PDF"
         Dim intPdfs As Integer = IO.Directory.GetFiles(strCarpetaPdf).Length
         Dim pdcVista As Printing.PrintDocument = Nothing
+        Dim lstPaginas As New List(Of Integer)
+        Dim fntVista As Func(Of PrintPreviewDialog) = Function() Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault(Function(frm) frm.Visible)
 
-        subContestaDialogo(Of PrintPreviewDialog)(Function() Application.OpenForms.OfType(Of PrintPreviewDialog).FirstOrDefault(Function(frm) frm.Visible),
-                                                  Sub(frm)
-                                                      pdcVista = frm.Document
-                                                      subPulsaImprimirVistaPreliminar(frm)
-                                                      frm.Close()
-                                                  End Sub)
+        ' Una vista cerrada sin imprimir no deja vacía la siguiente.
+        subContestaDialogo(fntVista, Sub(frm)
+                                         lstPaginas.Add(intPaginasVistaPreliminar(frm))
+                                         frm.Close()
+                                     End Sub)
+        subPulsaBarra(frmHijo.cmdtsbVistaPreliminar)
+        subContestaDialogo(fntVista, Sub(frm)
+                                         pdcVista = frm.Document
+                                         lstPaginas.Add(intPaginasVistaPreliminar(frm))
+                                         subPulsaImprimirVistaPreliminar(frm)
+                                         frm.Close()
+                                     End Sub)
         subPulsaBarra(frmHijo.cmdtsbVistaPreliminar)
         Assert.NotNull(pdcVista)
+        Assert.Equal({1, 1}, lstPaginas)
         subContestaDialogoComun()
         frmHijo.mnuPropiedadesImpresion.PerformClick()
         subPulsaBarra(frmHijo.cmdtsbImprimir)

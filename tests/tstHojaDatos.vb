@@ -165,12 +165,7 @@ Public Class tstHojaDatos
         fntMenu(frm, "mnuImprimir").PerformClick()
         subContestaDialogo(Of PrintPreviewDialog)(
             Sub(dlg)
-                Dim fldPaginas As Reflection.FieldInfo = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                Dim dtmVista As Date = Now.AddSeconds(10)
-                Do While fldPaginas.GetValue(dlg.PrintPreviewControl) Is Nothing AndAlso Now < dtmVista
-                    Application.DoEvents()
-                Loop
-                intPaginasVista = CType(fldPaginas.GetValue(dlg.PrintPreviewControl), Drawing.Printing.PreviewPageInfo()).Length
+                intPaginasVista = intPaginasVistaPreliminar(dlg)
                 dlg.Close()
             End Sub)
         fntMenu(frm, "mnuVistaPreliminar").PerformClick()

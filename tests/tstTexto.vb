@@ -1,6 +1,5 @@
 ' Ventana de texto (frmHijoTexto): editar, guardar, cerrar con aviso, buscar y reemplazar, imprimir.
 Imports System.IO
-Imports System.Drawing.Printing
 
 Public Class tstTexto
     Implements IDisposable
@@ -128,10 +127,7 @@ Public Class tstTexto
         subContestaDialogoComun()
         subContestaDialogo(Of PrintPreviewDialog)(
             Sub(dlg)
-                Dim ctlVista As New PreviewPrintController
-                dlg.Document.PrintController = ctlVista
-                dlg.Document.Print()
-                intPaginas = ctlVista.GetPreviewPageInfo.Length
+                intPaginas = intPaginasVistaPreliminar(dlg)
                 subPulsaImprimirVistaPreliminar(dlg)
                 dlg.Close()
             End Sub)
