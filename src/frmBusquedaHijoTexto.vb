@@ -120,6 +120,7 @@ Public Class frmBusquedaHijoTexto
         frmFormularioTexto.Focus()
         frmFormularioTexto.rtfTexto.Focus()
         udtParametros.strPatronBusqueda = Me.cboBuscar.Text
+        udtParametros.udtOpcionesBusqueda = enuOpciones
         ' Store the position just past the match so the next search resumes after it. For example,
         ' a match of "casa" at 10 makes the next search start at 14.
         udtParametros.lngUltimaPosicion = udtParametros.lngUltimaPosicion + Me.cboBuscar.Text.Length()

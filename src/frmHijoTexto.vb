@@ -215,16 +215,18 @@ Public Class frmHijoTexto
 #Region "Propiedades versión 2.0"
 
     ''' <summary>
-    ''' Only the last position and the search pattern are copied in and out.
+    ''' The last position, the search pattern and the search options are copied in and out.
     ''' </summary>
     Public Property proDatosBusqueda() As V15_LibClasesVB.udtParametrosBusqueda
         Get
             proDatosBusqueda.lngUltimaPosicion = _udtPropiedadBusqueda.lngUltimaPosicion
             proDatosBusqueda.strPatronBusqueda = _udtPropiedadBusqueda.strPatronBusqueda
+            proDatosBusqueda.udtOpcionesBusqueda = _udtPropiedadBusqueda.udtOpcionesBusqueda
         End Get
         Set(ByVal value As V15_LibClasesVB.udtParametrosBusqueda)
             _udtPropiedadBusqueda.lngUltimaPosicion = value.lngUltimaPosicion
             _udtPropiedadBusqueda.strPatronBusqueda = value.strPatronBusqueda
+            _udtPropiedadBusqueda.udtOpcionesBusqueda = value.udtOpcionesBusqueda
         End Set
     End Property
 

@@ -117,6 +117,27 @@ Public Class tstTexto
         End With
         Assert.Equal("Casa casa Cas casa", frmTexto.rtfTexto.Text)
         frmTexto.Dispose()
+
+        ' Siguiente (menú Edición) sigue con las opciones de la búsqueda: mayúsculas, y después palabras completas.
+        frmTexto = frmNuevoTexto("gato Gato gato")
+        frmTexto.mnuBuscar.PerformClick()
+        With gfrmBusquedaReemplazosTexto
+            .chkMayusculas.Checked = True
+            .chkCompletas.Checked = False
+            .cboBuscar.Text = "gato"
+            .cmdBuscar.PerformClick()
+            frmTexto.mnuSiguiente.PerformClick()
+            Assert.Equal(10, frmTexto.rtfTexto.SelectionStart)
+            frmTexto.Dispose()
+            frmTexto = frmNuevoTexto("gato gatos gato")
+            frmTexto.mnuBuscar.PerformClick()
+            .chkCompletas.Checked = True
+            .cboBuscar.Text = "gato"
+            .cmdBuscar.PerformClick()
+            frmTexto.mnuSiguiente.PerformClick()
+            Assert.Equal(11, frmTexto.rtfTexto.SelectionStart)
+        End With
+        frmTexto.Dispose()
     End Sub
 
     <Fact> Public Sub Imprimir_PrevisualizaYSacaElPdf()
