@@ -1189,7 +1189,7 @@ Public Class clsCalculosEstadisticos
 
         'Se controla el número de datos a tratar, los cuales han de ser
         'superior a dos para que los cálculos se puedan llevar a cabo
-        If indice_sup_filaX - indice_inf_filaX < 2 Then
+        If indice_sup_filaX - indice_inf_filaX < 2 Or indice_sup_filaY - indice_inf_filaY < 2 Then
             clsError.subAnadeMensaje(CONST_ERR_10 & _
             "Los cálculos no se realizan para menos de 2 datos")
         End If
@@ -1296,7 +1296,7 @@ Public Class clsCalculosEstadisticos
 
         'Se controla el número de datos a tratar, los cuales han de ser
         'superior a dos para que los cálculos se puedan llevar a cabo
-        If indice_sup_filaX - indice_inf_filaX < 2 Then
+        If indice_sup_filaX - indice_inf_filaX < 2 Or indice_sup_filaY - indice_inf_filaY < 2 Then
             clsError.subAnadeMensaje(CONST_ERR_11 & _
             "Los cálculos no se realizan para menos de 2 datos")
         End If

@@ -29,9 +29,14 @@ Public Class frmBusquedaHijoTexto
     End Sub
 
     Private Sub cmdReemplazar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReemplazar.Click
-        ' Replace only when a match is selected, then move on to the next match.
-        If _frmFormularioTexto.rtfTexto.SelectedText <> "" Then
+        Dim udtParametros As udtParametrosBusqueda
+        ' Replace only when the selection is the pattern, then move on to the next match after the
+        ' replacement, whatever its length.
+        If String.Compare(_frmFormularioTexto.rtfTexto.SelectedText, Me.cboBuscar.Text, Not Me.chkMayusculas.Checked) = 0 Then
             _frmFormularioTexto.rtfTexto.SelectedText = Me.cboReemplazar.Text
+            udtParametros = _frmFormularioTexto.proDatosBusqueda
+            udtParametros.lngUltimaPosicion = _frmFormularioTexto.rtfTexto.SelectionStart
+            _frmFormularioTexto.proDatosBusqueda = udtParametros
         End If
         Me.blnRealizaBusqueda(_frmFormularioTexto)
         modModuloGeneral.subAnadeValorCombo(Me.cboReemplazar)
@@ -96,9 +101,9 @@ Public Class frmBusquedaHijoTexto
             enuOpciones = enuOpcionesBusqueda()
         End If
         Do
-            ' Find searches from the saved position to the end of the text and returns -1 when
-            ' there is no further match.
-            udtParametros.lngUltimaPosicion = frmFormularioTexto.rtfTexto.Find(Me.cboBuscar.Text.ToString, udtParametros.lngUltimaPosicion, frmFormularioTexto.rtfTexto.TextLength, enuOpciones)
+            ' Find searches from the saved position (at most the end of a text that has since been
+            ' shortened) to the end of the text and returns -1 when there is no further match.
+            udtParametros.lngUltimaPosicion = frmFormularioTexto.rtfTexto.Find(Me.cboBuscar.Text.ToString, Math.Min(udtParametros.lngUltimaPosicion, frmFormularioTexto.rtfTexto.TextLength), frmFormularioTexto.rtfTexto.TextLength, enuOpciones)
             If udtParametros.lngUltimaPosicion = -1 Then
                 'no hay más coincidencias; con esta ventana (TopMost) como dueña, la pregunta sale delante
                 If MessageBox.Show(Me, "No hay más coincidencias, ¿desea iniciar la búsqueda?", "Atención", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.OK Then
@@ -164,9 +169,11 @@ Public Class frmBusquedaHijoTexto
 
 
     Public Sub subBuscaSiguiente(ByVal frmFormulario As frmHijoTexto)
-        ' An empty pattern means no earlier search, so nothing is done.
+        ' An empty pattern means no earlier search, so nothing is done. The saved pattern goes back
+        ' into the combo, which reopening the window empties.
         If frmFormulario.proDatosBusqueda.strPatronBusqueda <> "" Then
             Me._enuTipoVentana = enuInvocaBusqueda.BuscaSiguiente
+            Me.cboBuscar.Text = frmFormulario.proDatosBusqueda.strPatronBusqueda
             blnRealizaBusqueda(frmFormulario)
         End If
     End Sub

@@ -35,8 +35,9 @@ Public Class frmDirectorioFija
 #End Region
 
     Private Sub cmdAyuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAyuda.Click
-        Dim frmMostrarMensaje As New V15_LibClasesVB.frmMensaje(CONST_MENSAJE_1, "", V15_LibClasesVB.frmMensaje.enuTiposMensajes.MENSAJE)
-        frmMostrarMensaje.ShowDialog()
+        Using frmMostrarMensaje As New V15_LibClasesVB.frmMensaje(CONST_MENSAJE_1, "", V15_LibClasesVB.frmMensaje.enuTiposMensajes.MENSAJE)
+            frmMostrarMensaje.ShowDialog()
+        End Using
     End Sub
 
 #Region "Funciones"
@@ -87,6 +88,7 @@ Public Class frmDirectorioFija
 
     Public Function strIniciaVentanaDirectorios(ByVal strDirectorioInicio As String) As String
         Dim ndNodo As TreeNode = Nothing
+        Dim ndNodoNivel As TreeNode
         Dim strSubnivel As String = ""
         ' The start folder is created first so that every level of it can be found while walking
         ' down the tree.
@@ -126,7 +128,7 @@ Public Class frmDirectorioFija
 
                 ndNodo = treSubdirectorios.Nodes(intIndiceNodoColeccion)
 
-                Do
+                Do While intIndiceNivel < arrstrNivelesDirectorio.Length()
                     strSubnivel = ""
 
                     ' Joins the levels up to the current one, so level 1 gives "C:\Datos\" before
@@ -138,12 +140,14 @@ Public Class frmDirectorioFija
                     strSubnivel = strSubnivel.Substring(0, strSubnivel.Length - 1)
 
                     ' The title is passed in upper case because the match compares it to the node
-                    ' text in upper case.
-                    ndNodo = strAjustaNivelDefecto(strSubnivel, arrstrNivelesDirectorio(intIndiceNivel).ToUpper, ndNodo)
+                    ' text in upper case. A level that is not found ends the walk on the last found.
+                    ndNodoNivel = strAjustaNivelDefecto(strSubnivel, arrstrNivelesDirectorio(intIndiceNivel).ToUpper, ndNodo)
+                    If IsNothing(ndNodoNivel) Then Exit Do
+                    ndNodo = ndNodoNivel
 
                     intIndiceNivel = intIndiceNivel + 1
 
-                Loop Until (IsNothing(ndNodo) Or intIndiceNivel >= arrstrNivelesDirectorio.Length())
+                Loop
 
                 Exit For
             End If

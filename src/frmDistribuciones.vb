@@ -255,7 +255,7 @@ Public Class frmDistribuciones
         txtVariable3.Visible = True
         txtSalida.Text = ""
 
-        imgDistribucion.Image = gclsImagenes.proImgImagen(V15_LibClasesVB.clsImagenes.enuImagenes.imgPoisson)
+        imgDistribucion.Image = gclsImagenes.proImgImagen(V15_LibClasesVB.clsImagenes.enuImagenes.imgNormal)
 
         Select Case intSubOpcion
             Case 1

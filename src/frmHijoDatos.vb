@@ -107,10 +107,10 @@ Public Class frmHijoDatos
         dlgGrabaFormulario.FileName = proNombreFichero
         If dlgGrabaFormulario.ShowDialog = System.Windows.Forms.DialogResult.OK Then
 
-            ' The file type is chosen by searching the upper-cased full path for the extension,
+            ' The file type is chosen by the extension at the end of the upper-cased full path,
             ' not by the dialog's filter index. This is why the extension constants must stay
             ' upper case. A name with neither extension is not written.
-            If dlgGrabaFormulario.FileName.ToUpper.IndexOf(CONST_EXTENSION_frmHijoDatos_VTS) <> -1 Then
+            If dlgGrabaFormulario.FileName.ToUpper.EndsWith(CONST_EXTENSION_frmHijoDatos_VTS) Then
                 proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
                 proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 ' With "C:\Datos\serie.vts" the location becomes "C:\Datos" and the name "serie".
@@ -125,7 +125,7 @@ Public Class frmHijoDatos
                     udtError.enuMuestraError(CONST_ERR_1, exError)
                 End Try
             End If
-            If dlgGrabaFormulario.FileName.ToUpper.IndexOf(CONST_EXTENSION_frmHijoDatos_XLS) <> -1 Then
+            If dlgGrabaFormulario.FileName.ToUpper.EndsWith(CONST_EXTENSION_frmHijoDatos_XLS) Then
                 proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
                 proNombreFichero = dlgGrabaFormulario.FileName.Substring(dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                 proNombreFichero = proNombreFichero.Substring(0, proNombreFichero.Length - 4)
@@ -134,6 +134,8 @@ Public Class frmHijoDatos
                 Try
                     AxF1Book.Write(proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_XLS.ToLower, _intTipoFichero)
                 Catch exError As Exception
+                    udtError = New frmError
+                    udtError.enuMuestraError(CONST_ERR_1, exError)
                 End Try
             End If
         End If
@@ -1007,12 +1009,12 @@ Public Class frmHijoDatos
                     strNombreCompleto = proUbicacionFichero & "\" & proNombreFichero & CONST_EXTENSION_frmHijoDatos_VTS.ToLower
             End Select
             AxF1Book.Write(strNombreCompleto, _intTipoFichero)
+            ' Cleared only when Write succeeded, so a failed save is offered again on close.
+            _blnCambiaDatos = False
         Catch exError As Exception
             udtError = New frmError
             udtError.enuMuestraError(CONST_ERR_1, exError)
         End Try
-        ' Cleared even when Write failed, so a failed save is not offered again on close.
-        _blnCambiaDatos = False
     End Sub
 
     Private Sub subImprimir()
@@ -1249,7 +1251,7 @@ Public Class frmHijoDatos
         intContadorNombre = 0
         For intContador = 0 To AxF1Book.Selection.Length - 1
             If AxF1Book.Selection.Substring(intContador, 1) = "," Then
-                strSeleccionHoja = AxF1Book.Selection.Substring(intContadorNombre, intContador)
+                strSeleccionHoja = AxF1Book.Selection.Substring(intContadorNombre, intContador - intContadorNombre)
                 Select Case intNumeroSeleccionesSeleccion(strSeleccionHoja)
                     Case 1
                         blnSeleccion1 = True

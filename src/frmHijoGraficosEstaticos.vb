@@ -400,7 +400,7 @@ Public Class frmHijoGraficosEstaticos
 
         _clsPaginaGraficosBase.proGrafico(0).proCursorInterrupcionesActivo = Not _clsPaginaGraficosBase.proGrafico(0).proCursorInterrupcionesActivo
 
-        Me.cmdtsbCursores.Checked = _clsPaginaGraficosBase.proGrafico(0).proDatosInstantaneosActivo
+        Me.cmdtsbCursores.Checked = _clsPaginaGraficosBase.proGrafico(0).proCursorActivo
         Me.cmdtsbZoom.Checked = _clsPaginaGraficosBase.proGrafico(0).proZoomActivo
     End Sub
 
@@ -467,6 +467,8 @@ Public Class frmHijoGraficosEstaticos
     Private Sub frmHijoGraficosEstaticos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         Dim clsError As New clsError
 
+        ' At application exit Closing has already deleted the graphs and the toolbar.
+        If Me._blnCierraVentana Then Exit Sub
         Me._blnCierraVentana = True
 
         Call _clsPaginaGraficosBase.proGrafico(0).subLiberaMemoria(clsError)

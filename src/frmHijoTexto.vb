@@ -51,7 +51,7 @@ Public Class frmHijoTexto
         dlgGrabaFormulario.FileName = proNombreFichero
         If dlgGrabaFormulario.ShowDialog() = Windows.Forms.DialogResult.OK Then
             'comprobar que la extensión del arhivo guardado es .txt
-            If Not dlgGrabaFormulario.FileName.ToUpper.IndexOf(CONST_EXTENSION_frmHijoTexto) = -1 Then
+            If dlgGrabaFormulario.FileName.ToUpper.EndsWith(CONST_EXTENSION_frmHijoTexto) Then
                 ' Example: "C:\Docs\nota.txt" gives the folder "C:\Docs" and then the name "nota",
                 ' after dropping the four characters of the extension.
                 proUbicacionFichero = dlgGrabaFormulario.FileName.Substring(0, dlgGrabaFormulario.FileName.LastIndexOf(IO.Path.DirectorySeparatorChar))
@@ -351,6 +351,8 @@ Public Class frmHijoTexto
             ' Reset for the next job, since the Static value outlives this print.
             intLineas = 0
         End If
+        fntFuenteLetra.Dispose()
+        fmtFormatoCadenas.Dispose()
     End Sub
 
 #End Region

@@ -282,7 +282,7 @@ Public Class frmMDIPrincipal
         clsError.subBorraMensajesError()
 
         'Trazas de texto
-        If strFichero.ToUpper.IndexOf(".TXT") <> -1 Then
+        If strFichero.ToUpper.EndsWith(".TXT") Then
             ' The path must contain a directory separator, or LastIndexOf returns -1 and Substring throws.
             ' E.g. "C:\datos\muestra.txt" gives folder "C:\datos" and base name "muestra".
             strDirectorioBase = strFichero.Substring(0, strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar))
@@ -304,10 +304,9 @@ Public Class frmMDIPrincipal
         End If
 
         'Visiostas o Variable|Valor
-        If strFichero.ToUpper.IndexOf(".VTS") <> -1 Or strFichero.ToUpper.IndexOf(".XLS") <> -1 Then
+        If strFichero.ToUpper.EndsWith(".VTS") Or strFichero.ToUpper.EndsWith(".XLS") Then
             strDirectorioBase = strFichero.Substring(0, strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar))
-            ' The type comes from the last four characters. If ".VTS" or ".XLS" appears only
-            ' inside the path, intTipoEjecucion stays 0.
+            ' The type comes from the last four characters.
             strExtensionTipo = strFichero.Substring(strFichero.Length - 4, 4).ToUpper
             If strExtensionTipo = ".VTS" Then
                 intTipoEjecucion = 12
@@ -333,7 +332,7 @@ Public Class frmMDIPrincipal
         End If
 
         'Gráficos estáticos generados por el toolbox
-        If strFichero.ToUpper.IndexOf(".GRP") <> -1 Then
+        If strFichero.ToUpper.EndsWith(".GRP") Then
             strDirectorioBase = strFichero.Substring(0, strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar))
             strNombreFicheroBase = strFichero.Substring(strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
             strNombreFicheroBase = strNombreFicheroBase.Substring(0, strNombreFicheroBase.Length - 4)

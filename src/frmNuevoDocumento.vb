@@ -151,12 +151,13 @@ Public Class frmNuevoDocumento
                 ' When the user declines to create the folder, the dialog stays open and no result
                 ' is stored.
                 If IO.Directory.Exists(cboUbicacion.Text) = False Then
-                    Dim frmMensaje As New V15_LibClasesVB.frmMensaje("Directorio nuevo", "El directorio no existe, ¿Desea crearlo?", tipoInterrogacion)
-                    If frmMensaje.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-                        IO.Directory.CreateDirectory(cboUbicacion.Text)
-                    Else
-                        Exit Sub
-                    End If
+                    Using frmMensaje As New V15_LibClasesVB.frmMensaje("Directorio nuevo", "El directorio no existe, ¿Desea crearlo?", tipoInterrogacion)
+                        If frmMensaje.ShowDialog = System.Windows.Forms.DialogResult.OK Then
+                            IO.Directory.CreateDirectory(cboUbicacion.Text)
+                        Else
+                            Exit Sub
+                        End If
+                    End Using
                 End If
                 _strNombreFichero = txtNombreFichero.Text
                 _strUbicacion = cboUbicacion.Text
@@ -185,8 +186,9 @@ Public Class frmNuevoDocumento
 
     Private Sub cmdAyuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAyuda.Click
         'Muestra la ayuda
-        Dim clsFormMensaje As New V15_LibClasesVB.frmMensaje(CONST_MENSAJE_1, "", tipoInformacion)
-        clsFormMensaje.ShowDialog()
+        Using clsFormMensaje As New V15_LibClasesVB.frmMensaje(CONST_MENSAJE_1, "", tipoInformacion)
+            clsFormMensaje.ShowDialog()
+        End Using
     End Sub
 
     ''' <summary>
@@ -207,11 +209,10 @@ Public Class frmNuevoDocumento
         End If
     End Sub
 
-    Private Sub frmNuevoDocumento_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' This runs on every activation, including the return from the dialogs this form opens,
-        ' and each time the name is reset to "Documento" plus the counter, for example
-        ' "Documento3".
-        txtNombreFichero.Text = "Documento" & gintContadorDocumento.ToString
+    Private Sub frmNuevoDocumento_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+        ' This runs each time the dialog is shown, not on the return from the dialogs this form
+        ' opens, and the name is reset to "Documento" plus the counter, for example "Documento3".
+        If Me.Visible Then txtNombreFichero.Text = "Documento" & gintContadorDocumento.ToString
     End Sub
 
     Public ReadOnly Property proNombreArchivo() As String

@@ -79,12 +79,13 @@ Namespace V15_LibClasesVB
             _lstGraficos.Add(New clsGrafico(_pnlPanel, enuTipo, New RectangleF(sngX, sngY, sngAncho, sngAlto)))
         End Sub
         ''' <summary>
-        ''' Borra el contenido (trazos y valores) de los gráficos; los gráficos siguen en la página.
+        ''' Borra el contenido (trazos y valores) de los gráficos y los quita de la página.
         ''' </summary>
         Public Sub subGraficoBorra(ByRef clsError As clsError)
             For Each clsGrafico As clsGrafico In _lstGraficos
                 clsGrafico.subLiberaMemoria(clsError)
             Next
+            _lstGraficos.Clear()
         End Sub
         Public Sub subPintadoActualiza(ByRef clsError As clsError)
             _pnlPanel.Invalidate()
@@ -249,14 +250,6 @@ Namespace V15_LibClasesVB
                 _blnCursorActivo = value
                 _pnlPanel.Invalidate()
             End Set
-        End Property
-        ''' <summary>
-        ''' Los datos instantáneos (los valores bajo el ratón) se muestran con el cursor.
-        ''' </summary>
-        Public ReadOnly Property proDatosInstantaneosActivo() As Boolean
-            Get
-                Return _blnCursorActivo
-            End Get
         End Property
         ''' <summary>
         ''' Al activarlo o desactivarlo el gráfico vuelve a sus ejes sin zoom.

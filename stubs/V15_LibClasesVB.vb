@@ -189,6 +189,7 @@ Namespace V15_LibClasesVB
             imgCysaRen
             imgBinomial
             imgPoisson
+            imgNormal
             imgtStudent
             imgFSnedecor
             imgJiPearson

@@ -226,6 +226,22 @@ Public Class tstGraficos
         frmHijo.Close()
     End Sub
 
+    ' Al salir del programa Closing ya borra los gráficos de la página; Closed no vuelve a ellos.
+    <Fact> Public Sub SalirDelPrograma_CierraElGraficoSinError()
+        Dim frmHijo As frmHijoGraficosEstaticos = frmGraficoPrueba()
+        Dim excError As Exception = Nothing
+        Dim udtManejador As New Threading.ThreadExceptionEventHandler(Sub(sender, e) excError = e.Exception)
+        AddHandler Application.ThreadException, udtManejador
+        gblnSalidaAplicacion = True
+        Try
+            frmHijo.Close()
+        Finally
+            gblnSalidaAplicacion = False
+            RemoveHandler Application.ThreadException, udtManejador
+        End Try
+        Assert.Null(excError)
+    End Sub
+
     ''' <summary>
     ''' El ajuste de los ejes da extremos redondos que abarcan los valores, negativos incluidos, y una
     ''' escala de anchura no nula cuando todos son iguales; los ejes fijos no cambian.

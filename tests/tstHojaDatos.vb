@@ -99,6 +99,15 @@ Public Class tstHojaDatos
         frm = frmAbreHoja(_strCarpeta & "/Copia.xls")
         Assert.Equal(1.25, frm.AxF1Book.NumberRC(2, 3))
         Assert.Equal("x", frm.AxF1Book.TextRC(3, 3))
+
+        ' Un fichero que no se puede escribir (abierto en exclusiva) da el error, no un guardado callado.
+        lstErroresMostrados.Clear()
+        Using stmBloqueo As New IO.FileStream(_strCarpeta & "/Copia.xls", IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.None)
+            subContestaDialogo(Of Form)(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = "MessageBoxForm"), Sub(f) f.DialogResult = DialogResult.Yes)
+            subContestaDialogoComun(_strCarpeta & "/Copia.xls")
+            fntMenu(frm, "mnuGuardarComo").PerformClick()
+        End Using
+        Assert.Single(lstErroresMostrados)
         frm.Close()
     End Sub
 

@@ -78,6 +78,28 @@ Public Class tstPrincipal
         subCierraHijos()
     End Sub
 
+    ' El nombre escrito sigue al volver de la pregunta de crear la carpeta, y es el del documento.
+    <Fact> Public Sub Nuevo_ElNombreEscritoSigueTrasLaPregunta()
+        Dim strCarpeta As String = strCarpetaNueva()
+        subContestaDialogo(Of frmNuevoDocumento)(
+            Sub(frm)
+                frm.lvwListadoPlantillas.Items.Cast(Of ListViewItem).First(Function(i) i.IndentCount = 0).Selected = True
+                frm.txtNombreFichero.Text = "MiNota"
+                frm.cboUbicacion.Text = strCarpeta
+                subContestaDialogo(Of frmMensaje)(Function() TryCast(Form.ActiveForm, frmMensaje), Sub(frmPregunta) frmPregunta.Close())
+                frm.cmdAceptar.PerformClick()
+                Dim dtmLimite As Date = Now.AddSeconds(5)
+                Do While Form.ActiveForm IsNot frm AndAlso Now < dtmLimite
+                    Application.DoEvents()
+                Loop
+                subContestaMensaje(DialogResult.OK)
+                frm.cmdAceptar.PerformClick()
+            End Sub)
+        _frmPrincipal.mnuArcNuevo.PerformClick()
+        Assert.Equal("MiNota", _frmPrincipal.ActiveMdiChild.Text)
+        subCierraHijos()
+    End Sub
+
     ' Con la DejaVu Sans, más alta, Mono no dibuja "Nombre Fichero:"; la Tahoma viene de fonts-wine.
     <Fact> Public Sub NuevoDocumento_LasEtiquetasTienenSuLetraTahoma()
         Using frm As New frmNuevoDocumento(New clsError)

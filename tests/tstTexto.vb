@@ -140,6 +140,34 @@ Public Class tstTexto
         frmTexto.Dispose()
     End Sub
 
+    ' Tras reemplazar, la búsqueda sigue después del texto puesto; Siguiente busca el patrón guardado
+    ' aunque la ventana, abierta de nuevo, tenga el combo vacío.
+    <Fact> Public Sub Buscar_SigueTrasElReemplazoYConElPatronGuardado()
+        Dim frmTexto As frmHijoTexto = frmNuevoTexto("lobo perro lobo")
+        frmTexto.mnuReemplazar.PerformClick()
+        With gfrmBusquedaReemplazosTexto
+            .chkMayusculas.Checked = True
+            .chkCompletas.Checked = False
+            .cboBuscar.Text = "lobo"
+            .cboReemplazar.Text = "lobolobo"
+            .cmdBuscar.PerformClick()
+            .cmdReemplazar.PerformClick()
+            Assert.Equal(15, frmTexto.rtfTexto.SelectionStart)
+            frmTexto.Dispose()
+
+            frmTexto = frmNuevoTexto("lobo lobo")
+            frmTexto.mnuBuscar.PerformClick()
+            .cboBuscar.Text = "lobo"
+            .cmdBuscar.PerformClick()
+            frmTexto.mnuBuscar.PerformClick()
+            .cmdCancelar.PerformClick()
+            subContestaMsgBox(DialogResult.Cancel)
+            frmTexto.mnuSiguiente.PerformClick()
+            Assert.Equal(5, frmTexto.rtfTexto.SelectionStart)
+        End With
+        frmTexto.Dispose()
+    End Sub
+
     <Fact> Public Sub Imprimir_PrevisualizaYSacaElPdf()
         Dim strPdf As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Dim intPdfAntes As Integer = If(Directory.Exists(strPdf), Directory.GetFiles(strPdf).Length, 0)
