@@ -35,7 +35,7 @@ Public Class frmDirectorioFija
 #End Region
 
     Private Sub cmdAyuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAyuda.Click
-        Using frmMostrarMensaje As New V15_LibClasesVB.frmMensaje(CONST_MENSAJE_1, "", V15_LibClasesVB.frmMensaje.enuTiposMensajes.MENSAJE)
+        Using frmMostrarMensaje As New V15_LibClasesVB.frmMensaje(CONST_MENSAJE_1, "", V15_LibClasesVB.frmMensaje.enuTiposMensajes.Informacion)
             frmMostrarMensaje.ShowDialog()
         End Using
     End Sub

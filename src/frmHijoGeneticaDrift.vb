@@ -114,13 +114,13 @@ Public Class frmHijoGeneticaDrift
             Me.cntJJ.proCajaTexto = 1
 
             'Iconos de Menúes.
-            Me.mnuCerrar.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.FORMULARIO_CERRAR2)
-            Me.mnuImprimir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.IMPRIMIR)
+            Me.mnuCerrar.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gCerrar)
+            Me.mnuImprimir.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.gImprimir)
             Me.mnuRun.Image = gclsImagenes.proImgIcono16(clsImagenes.enuIconos16.HERRAMIENTAS_RUN)
             'Iconos de Barras de Herramientas.
             Me.tsBarraHerramientas.ImageList = gclsImagenes.proListaImagenes16
             'Iconos.
-            Me.cmdtsbImprimir.ImageIndex = clsImagenes.enuIconos16.IMPRIMIR
+            Me.cmdtsbImprimir.ImageIndex = clsImagenes.enuIconos16.gImprimir
             ' ImageIndex uses the enum value as a position in the list assigned to
             ' tsBarraHerramientas.ImageList above, so the list has to be assigned first.
             Me.cmdtsbRun.ImageIndex = clsImagenes.enuIconos16.HERRAMIENTAS_RUN
@@ -284,19 +284,19 @@ Public Class frmHijoGeneticaDrift
             'Título del Gráfico.
             Me._clsGrafico.proTitulo = "Generation " & CType(Me.cntJJ.proCajaTexto, Int16)
             'Números Ejes.
-            Me._clsGrafico.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = 0
+            Me._clsGrafico.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gY, Nothing) = 0
             ' Rounds the largest bin count up to an even number for the top of the vertical axis:
             ' 7 gives (3 + 1) * 2 = 8, while 8 stays 8.
-            Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = CType((Math.Floor(sngMG / 2) + sngMG Mod 2) * 2, Single)
+            Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gY, Nothing) = CType((Math.Floor(sngMG / 2) + sngMG Mod 2) * 2, Single)
             ' The number of vertical units is the top divided by 6, 4 or 2, depending on its size.
             ' A top of 60 gives 15 units, and 130 gives 130 / 6 = 21.67, which the Int16
             ' conversion rounds to 22.
-            If Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) > 100 Then
-                Me._clsGrafico.proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = CType(Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) / 6, Int16)
-            ElseIf Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) > 40 Then
-                Me._clsGrafico.proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = CType(Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) / 4, Int16)
+            If Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gY, Nothing) > 100 Then
+                Me._clsGrafico.proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gY, Nothing) = CType(Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gY, Nothing) / 6, Int16)
+            ElseIf Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gY, Nothing) > 40 Then
+                Me._clsGrafico.proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gY, Nothing) = CType(Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gY, Nothing) / 4, Int16)
             Else
-                Me._clsGrafico.proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = CType(Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) / 2, Int16)
+                Me._clsGrafico.proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gY, Nothing) = CType(Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gY, Nothing) / 2, Int16)
             End If
             'Refresca gráfico.
             Call subVisualizaRefrescoGraficos(clsError)
@@ -368,37 +368,37 @@ Public Class frmHijoGeneticaDrift
             .proTitulo = "Generation " & CType(Me.cntJJ.proCajaTexto, Integer).ToString
             .proCursorActivo = False
             .proCursorInterrupcionesActivo = False
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = " "
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = System.Drawing.Color.White
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = Drawing.Color.White
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = clsGraficoEje.enuGridTipo.PUNTOS
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = True
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = Drawing.Color.White
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = clsGraficoEje.enuGridTipo.PUNTOS
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = False
-            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = Drawing.Color.White
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = clsGraficoEje.enuEscalaTipo.INDEFINIDA_SIN_EJE_STATIC
-            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = 1
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = 0
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gX, Nothing) = " "
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gX, Nothing) = System.Drawing.Color.White
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gX, Nothing) = Drawing.Color.White
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gX, Nothing) = clsGraficoEje.enuGridTipo.PUNTOS
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gX, Nothing) = True
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gX, Nothing) = Drawing.Color.White
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gX, Nothing) = clsGraficoEje.enuGridTipo.PUNTOS
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gX, Nothing) = False
+            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gX, Nothing) = Drawing.Color.White
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gX, Nothing) = clsGraficoEje.enuEscalaTipo.INDEFINIDA_SIN_EJE_STATIC
+            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gX, Nothing) = 1
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gX, Nothing) = 0
             ' The horizontal axis must reach 1.1 to cover the bar positions 0.1 to 1.1 drawn in
             ' subEjecucionGraficoMuestraDatos.
-            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = 1.1
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = 11
-            .proEjeEscalaFraccionDesplazamientoVisualizacion(clsGrafico.enuGrupoEjes.HORIZONTAL, Nothing) = 2.0F
+            .proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gX, Nothing) = 1.1
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gX, Nothing) = 11
+            .proEjeEscalaFraccionDesplazamientoVisualizacion(clsGrafico.enuGrupoEjes.gX, Nothing) = 2.0F
 
-            .proEjeTitulo(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = " "
-            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = System.Drawing.Color.White
-            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = Drawing.Color.White
-            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = clsGraficoEje.enuGridTipo.PUNTOS
-            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = True
-            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = Drawing.Color.White
-            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = clsGraficoEje.enuGridTipo.PUNTOS
-            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = False
-            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = Drawing.Color.White
-            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = 0
-            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = 0.0F
-            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = 5
-            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = clsGraficoEje.enuEscalaTipo.INDEFINIDA_SIN_EJE_STATIC
+            .proEjeTitulo(clsGrafico.enuGrupoEjes.gY, Nothing) = " "
+            .proEjeEscalaColorTexto(clsGrafico.enuGrupoEjes.gY, Nothing) = System.Drawing.Color.White
+            .proEjeEscalaColor(clsGrafico.enuGrupoEjes.gY, Nothing) = Drawing.Color.White
+            .proEjeGridUnidadesTipo(clsGrafico.enuGrupoEjes.gY, Nothing) = clsGraficoEje.enuGridTipo.PUNTOS
+            .proEjeGridUnidadesVisible(clsGrafico.enuGrupoEjes.gY, Nothing) = True
+            .proEjeGridUnidadesColor(clsGrafico.enuGrupoEjes.gY, Nothing) = Drawing.Color.White
+            .proEjeGridEntreUnidadesTipo(clsGrafico.enuGrupoEjes.gY, Nothing) = clsGraficoEje.enuGridTipo.PUNTOS
+            .proEjeGridEntreUnidadesVisible(clsGrafico.enuGrupoEjes.gY, Nothing) = False
+            .proEjeGridEntreUnidadesColor(clsGrafico.enuGrupoEjes.gY, Nothing) = Drawing.Color.White
+            .proEjeUnidadesNumeroDigitosPrecision(clsGrafico.enuGrupoEjes.gY, Nothing) = 0
+            .proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gY, Nothing) = 0.0F
+            .proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gY, Nothing) = 5
+            .proEjeEscalaTipo(clsGrafico.enuGrupoEjes.gY, Nothing) = clsGraficoEje.enuEscalaTipo.INDEFINIDA_SIN_EJE_STATIC
             .proTituloColor = Color.White
             .proFondoColor = Color.Black
             .proMarcoColor = Color.Black
@@ -475,10 +475,10 @@ Public Class frmHijoGeneticaDrift
             Call Me._clsGrafico.subTrazoBufferInicializa(clsError)
             Me._clsGrafico.proTitulo = "Generation " & CType(Me.cntJJ.proCajaTexto, Int16)
             'Números Ejes.
-            Me._clsGrafico.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = 0
+            Me._clsGrafico.proEjeUnidadesUnidadInicial(clsGrafico.enuGrupoEjes.gY, Nothing) = 0
             ' Until the next run, the empty chart shows a vertical axis from 0 to 10 in 10 units.
-            Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = 10
-            Me._clsGrafico.proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) = CType(Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.VERTICAL, Nothing) / 1, Int16)
+            Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gY, Nothing) = 10
+            Me._clsGrafico.proEjeUnidadesNumero(clsGrafico.enuGrupoEjes.gY, Nothing) = CType(Me._clsGrafico.proEjeUnidadesUnidadFinal(clsGrafico.enuGrupoEjes.gY, Nothing) / 1, Int16)
 
             'Refresca gráfico.
             Call subVisualizaRefrescoGraficos(clsError)
@@ -505,9 +505,9 @@ Public Class frmHijoGeneticaDrift
 
         'Declaraciones de objetos.
         If gblnSalidaAplicacion Then
-            objFrmMensaje = New frmMensaje("Atención", "¿Desea guardar los Cambios?", frmMensaje.enuTiposMensajes.PREGUNTA_NODEFINE_3)
+            objFrmMensaje = New frmMensaje("Atención", "¿Desea guardar los Cambios?", frmMensaje.enuTiposMensajes.gPregunta)
         Else
-            objFrmMensaje = New frmMensaje("Atención", "¿Desea guardar los Cambios?", frmMensaje.enuTiposMensajes.PREGUNTA_NODEFINE_4)
+            objFrmMensaje = New frmMensaje("Atención", "¿Desea guardar los Cambios?", frmMensaje.enuTiposMensajes.gPreguntaSinCancelar)
         End If
         'Se va a cerrar la ventana.
         Me._blnCierraVentana = True

@@ -20,7 +20,7 @@ Public Class frmHijoGeneticaEsquema
       Try
 
          'Menú ficha principal.
-         Me.mnuCerrar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.Cerrar)
+         Me.mnuCerrar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gCerrar)
 
          Me.pbImagenEsquema.Image = gclsImagenes.bmpImagen(V15_LibClasesVB.clsImagenes.enuImagenes.imgEsquemaGenetica)
 

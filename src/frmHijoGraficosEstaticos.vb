@@ -313,20 +313,20 @@ Public Class frmHijoGraficosEstaticos
         Me.Text = Me.proNombreFichero
 
         ' Ponemos las imagenes / iconos en los menus
-        Me.mnuCerrar.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.fmrcmnlCerrar)
-        Me.mnuGuardar.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.filGuardar)
-        Me.mnuGuardarComo.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.filGuardarComo)
-        Me.mnuPresentacionPreliminar.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.filImprimirPreliminar)
+        Me.mnuCerrar.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gCerrar)
+        Me.mnuGuardar.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gGuarda)
+        Me.mnuGuardarComo.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gGuardaComo)
+        Me.mnuPresentacionPreliminar.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gVistaPreliminar_archivo)
         Me.mnuPropiedadesImpresion.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.filImpresoraPropiedades)
-        Me.mnuImprimir.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.filImprimir)
-        Me.mnuCopiarImagen.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.filCopiar)
+        Me.mnuImprimir.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gImprimir)
+        Me.mnuCopiarImagen.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gCopiar)
         Me.mnuPropiedades.Image = modDeclaracionesPlataforma.gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.edtPropiedades)
 
 
         ' Ponemos las imagenes / iconos en la barra de herramientas
         Me.tsBarraHerramientas.ImageList = modDeclaracionesPlataforma.gclsImagenes.proListaImagenes16
-        Me.cmdtsbImprimir.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.filImprimir
-        Me.cmdtsbVistaPreliminar.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.filImprimirPreliminar
+        Me.cmdtsbImprimir.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gImprimir
+        Me.cmdtsbVistaPreliminar.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gVistaPreliminar_archivo
         Me.cmdtsbPropiedades.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.edtPropiedades
         Me.cmdtsbCursores.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.graCursorActivar
         Me.cmdtsbZoom.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.graZoom
@@ -339,8 +339,8 @@ Public Class frmHijoGraficosEstaticos
         ' Graph 0 must exist before the next two lines and before any handler, since they all
         ' index proGrafico(0).
         Me.proPaginaGraficos.subGraficoAnade(clsError, clsGrafico.enuTipo.gEstático, 0.0F, 0.0F, 1.0F, 0.92F)
-        ' Axis group 0, axis 0 of graph 0 is set to autoscale.
-        Me.proPaginaGraficos.proGrafico(0).proEjeEscalaTipo(CType(0, V15_LibClasesVB.clsGrafico.enuGrupoEjes), 0) = V15_LibClasesVB.clsGraficoEje.enuEscalaTipo.gAutoescala
+        ' Axis 0 of the X axis group of graph 0 is set to autoscale.
+        Me.proPaginaGraficos.proGrafico(0).proEjeEscalaTipo(V15_LibClasesVB.clsGrafico.enuGrupoEjes.gX, 0) = V15_LibClasesVB.clsGraficoEje.enuEscalaTipo.gAutomatica
         Me.proPaginaGraficos.proGrafico(0).proTrazoGuardaValores = True
     End Sub 'subInvocacionDespuesConstructor
 

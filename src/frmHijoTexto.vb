@@ -139,21 +139,21 @@ Public Class frmHijoTexto
             proUbicacionFichero = strUbicacionFichero
             Me.Text = proNombreFichero
             'Colocar imágenes a los menús de este formulario
-            mnuCerrar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.imgCerrar)
-            mnuGuardar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.imgGuardar)
-            mnuGuardarComo.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.imgGuardarComo)
-            mnuImprimir.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.imgImprimir)
+            mnuCerrar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gCerrar)
+            mnuGuardar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gGuarda)
+            mnuGuardarComo.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gGuardaComo)
+            mnuImprimir.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gImprimir)
             mnuDeshacer.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.imgDeshacer)
-            mnuCortar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.imgCortar)
-            mnuCopiar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.imgCopiar)
-            mnuPegar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.imgPegar)
-            mnuBuscar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.imgBuscar)
+            mnuCortar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gCortar)
+            mnuCopiar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gCopiar)
+            mnuPegar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gPegar)
+            mnuBuscar.Image = gclsImagenes.proImgIcono16(V15_LibClasesVB.clsImagenes.enuIconos16.gBuscar_archivo)
 
             ' ----------------------- BARRA DE HERRAMIENTAS ------------------------------------------------
             tsBarraHerramientas.ImageList = gclsImagenes.proListaImagenes16
             ' The enum value is used as an index into the shared image list, so the list must
             ' follow the enum's order.
-            cmdtsbImprimir.ImageIndex = CType(V15_LibClasesVB.clsImagenes.enuIconos16.imgImprimir, Integer)
+            cmdtsbImprimir.ImageIndex = V15_LibClasesVB.clsImagenes.enuIconos16.gImprimir
             ' ----------------------- FIN BARRA DE HERRAMIENTAS ----------------------------------------------
 
             _udtPropiedadBusqueda = New V15_LibClasesVB.udtParametrosBusqueda
@@ -257,9 +257,9 @@ Public Class frmHijoTexto
         Dim frmMsg As V15_LibClasesVB.frmMensaje
         ' The message type depends on whether the whole application is exiting.
         If gblnSalidaAplicacion Then
-            frmMsg = New V15_LibClasesVB.frmMensaje("Atención", "¿Desea guardar los Cambios?", V15_LibClasesVB.frmMensaje.enuTiposMensajes.CanceladoContestar)
+            frmMsg = New V15_LibClasesVB.frmMensaje("Atención", "¿Desea guardar los Cambios?", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gPregunta)
         Else
-            frmMsg = New V15_LibClasesVB.frmMensaje("Atención", "¿Desea guardar los Cambios?", V15_LibClasesVB.frmMensaje.enuTiposMensajes.canceladoContestarContestar)
+            frmMsg = New V15_LibClasesVB.frmMensaje("Atención", "¿Desea guardar los Cambios?", V15_LibClasesVB.frmMensaje.enuTiposMensajes.gPreguntaSinCancelar)
         End If
 
         ' Set before the prompt so the Enter handler does not put the toolbar back while the form

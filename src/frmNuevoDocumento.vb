@@ -151,7 +151,7 @@ Public Class frmNuevoDocumento
                 ' When the user declines to create the folder, the dialog stays open and no result
                 ' is stored.
                 If IO.Directory.Exists(cboUbicacion.Text) = False Then
-                    Using frmMensaje As New V15_LibClasesVB.frmMensaje("Directorio nuevo", "El directorio no existe, ¿Desea crearlo?", tipoInterrogacion)
+                    Using frmMensaje As New V15_LibClasesVB.frmMensaje("Directorio nuevo", "El directorio no existe, ¿Desea crearlo?", Pregunta)
                         If frmMensaje.ShowDialog = System.Windows.Forms.DialogResult.OK Then
                             IO.Directory.CreateDirectory(cboUbicacion.Text)
                         Else
@@ -186,7 +186,7 @@ Public Class frmNuevoDocumento
 
     Private Sub cmdAyuda_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAyuda.Click
         'Muestra la ayuda
-        Using clsFormMensaje As New V15_LibClasesVB.frmMensaje(CONST_MENSAJE_1, "", tipoInformacion)
+        Using clsFormMensaje As New V15_LibClasesVB.frmMensaje(CONST_MENSAJE_1, "", Informacion)
             clsFormMensaje.ShowDialog()
         End Using
     End Sub

@@ -198,9 +198,7 @@ Namespace V15_LibClasesVB
         End Enum
         Public Enum enuGrupoEjes
             gX = 0
-            HORIZONTAL = 0
             gY = 1
-            VERTICAL = 1
         End Enum
         Public Enum enuDatosInstantaneosPosicion
             gDerecha
@@ -649,7 +647,6 @@ Namespace V15_LibClasesVB
     Public Class clsGraficoEje
         Public Enum enuEscalaTipo
             gAutomatica
-            gAutoescala = gAutomatica
             INDEFINIDA_SIN_EJE_STATIC
         End Enum
         Public Enum enuGridTipo

@@ -88,16 +88,9 @@ Namespace V15_LibClasesVB
 
         <Flags()> Public Enum enuTiposMensajes
             Informacion = 1
-            tipoInformacion = 1
-            MENSAJE = 1
             Pregunta = 2
-            tipoInterrogacion = 2
             gPreguntaSinCancelar = 3
-            canceladoContestarContestar = 3
-            PREGUNTA_NODEFINE_4 = 3
             gPregunta = 4
-            CanceladoContestar = 4
-            PREGUNTA_NODEFINE_3 = 4
         End Enum
 
         Public Sub New(ByVal strTitulo As String, ByVal strMensaje As String, ByVal enuTipo As enuTiposMensajes)
@@ -146,31 +139,14 @@ Namespace V15_LibClasesVB
             gSeleccionado
             gNoSeleccionado
             gCerrar
-            Cerrar = gCerrar
-            fmrcmnlCerrar = gCerrar
-            imgCerrar = gCerrar
-            FORMULARIO_CERRAR2 = gCerrar
             gGuarda
-            filGuardar = gGuarda
-            imgGuardar = gGuarda
             gGuardaComo
-            filGuardarComo = gGuardaComo
-            imgGuardarComo = gGuardaComo
             gVistaPreliminar_archivo
-            filImprimirPreliminar = gVistaPreliminar_archivo
             gImprimir
-            IMPRIMIR = gImprimir
-            filImprimir = gImprimir
-            imgImprimir = gImprimir
             gCortar
-            imgCortar = gCortar
             gCopiar
-            imgCopiar = gCopiar
-            filCopiar = gCopiar
             gPegar
-            imgPegar = gPegar
             gBuscar_archivo
-            imgBuscar = gBuscar_archivo
             gGraficoAsistente
             HERRAMIENTAS_RUN
             filImpresoraPropiedades
