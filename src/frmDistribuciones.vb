@@ -29,20 +29,20 @@ Public Class frmDistribuciones
 
     Private Sub cboModoCalculo_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboModoCalculo.SelectedIndexChanged
 
-        ' These integer literals must equal the enum values used in subAjustaFuncionDistribucion.
-        ' Both depend on the "[NN]" prefixes added in subInvocacionDespuesConstructor.
+        ' Like subAjustaFuncionDistribucion, this depends on the "[NN]" prefixes added in
+        ' subInvocacionDespuesConstructor.
         Select Case CInt(cboDistribucion.Text.Substring(1, 2))
-            Case 0 'Binomial
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gBinomial
                 subAjustaFuncionBinomial(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case 2 'Normal
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gNormal
                 subAjustaFuncionNormal(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case 1 'Poisson
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gPoisson
                 subAjustaFuncionPoisson(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case 3 't Student
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gtStudent
                 subAjustaFunciontStudent(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case 4 'F Snedecor
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gFSnedecor
                 subAjustaFuncionFSnedecor(CInt(cboModoCalculo.Text.Substring(1, 2)))
-            Case 5 'Ji Pearson
+            Case clsCalculosEstadisticos.enuTiposDistribucion.gJiPearson
                 subAjustaFuncionJiPearson(CInt(cboModoCalculo.Text.Substring(1, 2)))
         End Select 'Select Case CInt(cboDistribucion.Text.Substring(1, 2))
 

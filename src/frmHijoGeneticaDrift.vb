@@ -84,7 +84,7 @@ Public Class frmHijoGeneticaDrift
         'Error al crear formulario de esquema.
         If clsError.proHayErrores Then
             objFormError = New frmError()
-            objFormError.enuMuestraError("frmHijGenDri mnuEsquema_Click:", clsError)
+            objFormError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuEsquema_Click:", clsError)
         End If
     End Sub
 #End Region
@@ -98,16 +98,16 @@ Public Class frmHijoGeneticaDrift
             Me.cntPo.proCajaTexto = 0.5
             ' These ranges must match the limits passed to subEjecucionTestaEntrada in
             ' subEjecucionEjecuta and in the Validated handlers.
-            Me.cntPo.proCajaTextoAyuda = "Valores entre " & 0.01.ToString & " y " & 0.99.ToString
+            Me.cntPo.proCajaTextoAyuda = "Valores entre " & GEN_Po_MINIMO.ToString & " y " & GEN_Po_MAXIMO.ToString
 
             Me.cntn.proCajaTexto = 10
-            Me.cntn.proCajaTextoAyuda = "Valores entre " & 2.0.ToString & " y " & 100.0.ToString
+            Me.cntn.proCajaTextoAyuda = "Valores entre " & GEN_n_MINIMO.ToString & " y " & GEN_n_MAXIMO.ToString
 
             Me.cntm.proCajaTexto = 10
-            Me.cntm.proCajaTextoAyuda = "Valores entre " & 2.0.ToString & " y " & 130.0.ToString
+            Me.cntm.proCajaTextoAyuda = "Valores entre " & GEN_m_MINIMO.ToString & " y " & GEN_m_MAXIMO.ToString
 
             Me.cntit.proCajaTexto = 10
-            Me.cntit.proCajaTextoAyuda = "Valores entre " & 2.0.ToString & " y " & 100.0.ToString
+            Me.cntit.proCajaTextoAyuda = "Valores entre " & GEN_it_MINIMO.ToString & " y " & GEN_it_MAXIMO.ToString
 
             ' Generation 1 is the lowest value subEjecucionTestaEntrada accepts for cntJJ. It must
             ' be set before subVisualizaConfigura, which reads it for the chart title.
@@ -205,11 +205,11 @@ Public Class frmHijoGeneticaDrift
         ' be picked.
         Me.cntJJ.Enabled = True
         'Testear entrada por teclado.
-        'El límite superior es literal y se define por la tabla utilizada en el cálculo.
-        Call Me.subEjecucionTestaEntrada(Me.cntPo, 0.99, 0.01)
-        Call Me.subEjecucionTestaEntrada(Me.cntn, 100, 2)
-        Call Me.subEjecucionTestaEntrada(Me.cntm, 130, 2)
-        Call Me.subEjecucionTestaEntrada(Me.cntit, 100, 2)
+        'El límite superior se define por la tabla utilizada en el cálculo.
+        Call Me.subEjecucionTestaEntrada(Me.cntPo, GEN_Po_MAXIMO, GEN_Po_MINIMO)
+        Call Me.subEjecucionTestaEntrada(Me.cntn, GEN_n_MAXIMO, GEN_n_MINIMO)
+        Call Me.subEjecucionTestaEntrada(Me.cntm, GEN_m_MAXIMO, GEN_m_MINIMO)
+        Call Me.subEjecucionTestaEntrada(Me.cntit, GEN_it_MAXIMO, GEN_it_MINIMO)
         ' The limit for the chosen generation is the number of generations, so this must run after
         ' cntit has been checked on the line above. With 10 generations, asking for generation 15
         ' resets it to 1.
@@ -582,13 +582,13 @@ Public Class frmHijoGeneticaDrift
         Call subVisualizaLimpiaResultados()
     End Sub
     Private Sub cntPo_evtTextValidated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cntPo.evtTextValidated
-        Call Me.subEjecucionTestaEntrada(Me.cntPo, 0.99, 0.01)
+        Call Me.subEjecucionTestaEntrada(Me.cntPo, GEN_Po_MAXIMO, GEN_Po_MINIMO)
     End Sub
     Private Sub cntn_evtTextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cntn.evtTextChanged
         Call subVisualizaLimpiaResultados()
     End Sub
     Private Sub cntn_evtTextValidated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cntn.evtTextValidated
-        Call Me.subEjecucionTestaEntrada(Me.cntn, 100, 2)
+        Call Me.subEjecucionTestaEntrada(Me.cntn, GEN_n_MAXIMO, GEN_n_MINIMO)
         Me.lblPrimerosDatos.Text = ""
         Me.lDatosGrafico.Text = ""
         'Una nueva actualización del cálculo se lanza desde el botón RUN.
@@ -598,7 +598,7 @@ Public Class frmHijoGeneticaDrift
         Call subVisualizaLimpiaResultados()
     End Sub
     Private Sub cntm_evtTextValidated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cntm.evtTextValidated
-        Call Me.subEjecucionTestaEntrada(Me.cntm, 130, 2)
+        Call Me.subEjecucionTestaEntrada(Me.cntm, GEN_m_MAXIMO, GEN_m_MINIMO)
         Me.lblPrimerosDatos.Text = ""
         Me.lDatosGrafico.Text = ""
         'Una nueva actualización del cálculo se lanza desde el botón RUN.
@@ -608,7 +608,7 @@ Public Class frmHijoGeneticaDrift
         Call subVisualizaLimpiaResultados()
     End Sub
     Private Sub cntit_evtTextValidated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cntit.evtTextValidated
-        Call Me.subEjecucionTestaEntrada(Me.cntit, 100, 2)
+        Call Me.subEjecucionTestaEntrada(Me.cntit, GEN_it_MAXIMO, GEN_it_MINIMO)
         Me.lblPrimerosDatos.Text = ""
         Me.lDatosGrafico.Text = ""
         'Una nueva actualización del cálculo se lanza desde el botón RUN.

@@ -57,9 +57,9 @@ Public Class frmHijoGraficosEstaticos
     Protected Const CONST_POS_INICIO_VOLCADO_DATOS As Integer = 13
 
     '  Declaracion del control de errores
-    Protected Const CONST_ERR_1 As String = "frmHijGraEst-No posible abrir el fichero"
-    Protected Const CONST_ERR_2 As String = "frmHijGraEst-No es posible imprimir"
-    Protected Const CONST_ERR_3 As String = "frmHijGraEst-Error al actualizar el gráfico"
+    Protected Const CONST_ERR_1 As String = CONST_DESCRIPTOR_FORMULARIO & "-No posible abrir el fichero"
+    Protected Const CONST_ERR_2 As String = CONST_DESCRIPTOR_FORMULARIO & "-No es posible imprimir"
+    Protected Const CONST_ERR_3 As String = CONST_DESCRIPTOR_FORMULARIO & "-Error al actualizar el gráfico"
 
     '********************* Variables *********************
     Private _clsPaginaGraficosBase As V15_LibClasesVB.clsGraficoPagina
@@ -135,7 +135,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuGuardarComo_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuGuardarComo_Click", clsError)
         End If
     End Sub 'mnuGuardarComo_Click
 
@@ -146,7 +146,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuGuardarImagenComo_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuGuardarImagenComo_Click", clsError)
         End If
     End Sub
 
@@ -161,7 +161,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuPresentacionPreliminar_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuPresentacionPreliminar_Click", clsError)
         End If
     End Sub 'mnuPresentacionPreliminar_Click
 
@@ -174,7 +174,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuPropiedadesImpresion_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuPropiedadesImpresion_Click", clsError)
         End If
     End Sub 'mnuPropiedadesImpresion_Click
 
@@ -187,7 +187,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuImprimir1_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuImprimir1_Click", clsError)
         End If
     End Sub 'mnuImprimir1_Click
 
@@ -204,7 +204,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuCopiarImagen_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuCopiarImagen_Click", clsError)
         End If
     End Sub 'mnuCopiarImagen_Click
 
@@ -222,7 +222,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuPropiedades_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuPropiedades_Click", clsError)
         End If
     End Sub 'mnuPropiedades_Click
 
@@ -238,7 +238,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuListadoDatos_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuListadoDatos_Click", clsError)
         End If
     End Sub 'mnuListadoDatos_Click
 
@@ -254,7 +254,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuContenidoHorizontal_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuContenidoHorizontal_Click", clsError)
         End If
     End Sub
 
@@ -268,7 +268,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuContenidoMixto_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuContenidoMixto_Click", clsError)
         End If
     End Sub
 
@@ -282,7 +282,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst mnuContenidoVertical_Click", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " mnuContenidoVertical_Click", clsError)
         End If
     End Sub
     ' ******  Procedimientos de control de ventana *********
@@ -353,7 +353,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst subGuardaCambios", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " subGuardaCambios", clsError)
         End If
     End Sub 'subGuardaCambios
 
@@ -365,7 +365,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst subImprimir", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " subImprimir", clsError)
         End If
     End Sub
 
@@ -377,7 +377,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst subVistaPreliminar", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " subVistaPreliminar", clsError)
         End If
     End Sub
 
@@ -389,7 +389,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst subPropiedades", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " subPropiedades", clsError)
         End If
     End Sub
 
@@ -429,7 +429,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst frmHijoGraficosDatos_SizeChanged", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " frmHijoGraficosDatos_SizeChanged", clsError)
         End If
     End Sub 'frmHijoGraficosDatos_SizeChanged
 
@@ -460,7 +460,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst frmHijoGraficosDatos_Closing", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " frmHijoGraficosDatos_Closing", clsError)
         End If
     End Sub 'frmHijoGraficosDatos_Closing
 
@@ -483,7 +483,7 @@ Public Class frmHijoGraficosEstaticos
 
         If clsError.proHayErrores Then
             Dim frmError As New V15_LibClasesVB.frmError
-            Call frmError.enuMuestraError("frmHijGraEst frmHijoGraficosEstaticos_Closed", clsError)
+            Call frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " frmHijoGraficosEstaticos_Closed", clsError)
         End If
     End Sub
 

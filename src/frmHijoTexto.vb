@@ -194,7 +194,7 @@ Public Class frmHijoTexto
             End If
         Catch ex As Exception
             Dim frm As New V15_LibClasesVB.frmError
-            frm.enuMuestraError("frmHijTex subImprimir:", ex)
+            frm.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " subImprimir:", ex)
         End Try
     End Sub
 

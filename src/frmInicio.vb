@@ -82,7 +82,7 @@ Public Class frmInicio
         Dim frmNew As New frmMDIPrincipal(varError)
         If varError.proHayErrores = True Then
             Dim frmError As New frmError
-            frmError.enuMuestraError("frmInitmrInicioAplicacion_Tick:", varError)
+            frmError.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & "tmrInicioAplicacion_Tick:", varError)
             End
         End If
         Me.Hide()
@@ -97,7 +97,7 @@ Public Class frmInicio
         Dim clsError As New clsError
 
         ' Creamos objeto gclsImagenes
-        gclsImagenes = New clsImagenes(gstrDirectorioInicial + "\Iconos", clsError)
+        gclsImagenes = New clsImagenes(gstrDirectorioInicial + CONST_DIRECTORIO_ICONOS, clsError)
         If clsError.proHayErrores Then
             Dim frmNew As New frmError
             frmNew.enuMuestraError("Error al iniciar las imágenes", clsError)
@@ -109,9 +109,9 @@ Public Class frmInicio
         gstrLineaComandos = Command()
 
         ' Inicializar textos de la pantalla de entrada
-        Plataforma001.Text = "Simulation of Genetic Drift"
-        Plataforma002.Text = ""
-        Plataforma003.Text = "Genética V4.0"
+        Plataforma001.Text = CONST_PLATAFORMA001
+        Plataforma002.Text = CONST_PLATAFORMA002
+        Plataforma003.Text = CONST_PLATAFORMA003
         PlataForma004.Text = CONST_PLATAFORMA004
         PlataForma005.Text = CONST_PLATAFORMA005
 
@@ -132,7 +132,7 @@ Public Class frmInicio
         Try
 
             Dim wsShell As Object = CreateObject("WScript.Shell") 'Objeto para obtener el directorio del escritorio
-            gstrDirectorioDatos = wsShell.SpecialFolders("Desktop") & "\" & "Prácticas Datos\Genética 4.0" ' Directorio de datos
+            gstrDirectorioDatos = wsShell.SpecialFolders("Desktop") & "\" & CONST_DIRECTORIO_PRACTICAS ' Directorio de datos
 
             ' The ini files are copied only when the folder is missing. If the folder already
             ' exists, its files are left as they are.
@@ -143,8 +143,8 @@ Public Class frmInicio
                 ' Set plain attributes on the copies so they can be written later even if the
                 ' source files were read-only.
                 File.SetAttributes(gstrDirectorioDatos + "\" + "V4.0-Licencia.ini", FileAttributes.Normal)
-                File.Copy(gstrDirectorioInicial + "\" + "V4.0-Genetica.ini", gstrDirectorioDatos + "\" + "V4.0-Genetica.ini", True)
-                File.SetAttributes(gstrDirectorioDatos + "\" + "V4.0-Genetica.ini", FileAttributes.Normal)
+                File.Copy(gstrDirectorioInicial + "\" + CONST_CONFIGURACION_NOMBRE_FICHERO, gstrDirectorioDatos + "\" + CONST_CONFIGURACION_NOMBRE_FICHERO, True)
+                File.SetAttributes(gstrDirectorioDatos + "\" + CONST_CONFIGURACION_NOMBRE_FICHERO, FileAttributes.Normal)
 
             End If
 
@@ -154,7 +154,7 @@ Public Class frmInicio
             If Directory.Exists(gstrDirectorioDatos) Then Directory.Delete(gstrDirectorioDatos, True)
             clsError.subAnadeMensaje(ex)
             Dim frmNew As New frmError
-            frmNew.enuMuestraError("frmIni subInvocacionDespuesConstructor:", clsError)
+            frmNew.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " subInvocacionDespuesConstructor:", clsError)
             End
         End Try
 
@@ -238,7 +238,7 @@ Public Class frmInicio
         ' above is kept.
         If clsError.proHayErrores = True Then
             Dim frmNew As New frmError
-            frmNew.enuMuestraError("frmIni subInvocacionDespuesConstructor:", clsError)
+            frmNew.enuMuestraError(CONST_DESCRIPTOR_FORMULARIO & " subInvocacionDespuesConstructor:", clsError)
         End If
 
     End Sub

@@ -2,21 +2,21 @@ Imports V15_LibClasesVB
 
 Public Class frmMDIPrincipal
     Public Const CONST_DESCRIPTOR_FORMULARIO = "frmMDI"
-    Private Const CONST_ERROR_0 = "frmMDI-Error al modificar las propiedades del motor"
-    Private Const CONST_ERROR_1 = "frmMDI-Error al mostrar las grabaciones del motor"
-    Private Const CONST_ERROR_2 = "frmMDI-Error al iniciar el motor"
-    Private Const CONST_ERROR_3 = "frmMDI-Error al parar el motor"
-    Private Const CONST_ERROR_4 = "frmMDI-Error al grabar el motor"
-    Private Const CONST_ERROR_5 = "frmMDI-Error al realizar el test"
+    Private Const CONST_ERROR_0 = CONST_DESCRIPTOR_FORMULARIO & "-Error al modificar las propiedades del motor"
+    Private Const CONST_ERROR_1 = CONST_DESCRIPTOR_FORMULARIO & "-Error al mostrar las grabaciones del motor"
+    Private Const CONST_ERROR_2 = CONST_DESCRIPTOR_FORMULARIO & "-Error al iniciar el motor"
+    Private Const CONST_ERROR_3 = CONST_DESCRIPTOR_FORMULARIO & "-Error al parar el motor"
+    Private Const CONST_ERROR_4 = CONST_DESCRIPTOR_FORMULARIO & "-Error al grabar el motor"
+    Private Const CONST_ERROR_5 = CONST_DESCRIPTOR_FORMULARIO & "-Error al realizar el test"
 
-    Private Const CONST_ERR_1 = "frmMDI-Error al crear un documento nuevo"
-    Private Const CONST_ERR_2 = "frmMDI-Error al abrir un documento"
-    Private Const CONST_ERR_3 = "frmMDI-Error al guardar la configuración"
-    Private Const CONST_ERR_4 = "frmMDI-Error al leer la configuración"
-    Private Const CONST_ERR_5 = "frmMDI-Error al utilizar las herramientas de análisis de buffers"
+    Private Const CONST_ERR_1 = CONST_DESCRIPTOR_FORMULARIO & "-Error al crear un documento nuevo"
+    Private Const CONST_ERR_2 = CONST_DESCRIPTOR_FORMULARIO & "-Error al abrir un documento"
+    Private Const CONST_ERR_3 = CONST_DESCRIPTOR_FORMULARIO & "-Error al guardar la configuración"
+    Private Const CONST_ERR_4 = CONST_DESCRIPTOR_FORMULARIO & "-Error al leer la configuración"
+    Private Const CONST_ERR_5 = CONST_DESCRIPTOR_FORMULARIO & "-Error al utilizar las herramientas de análisis de buffers"
 
-    Private Const CONST_MEN_1 = "frmMDI-Salir aplicación"
-    Private Const CONST_MEN_2 = "frmMDI-Auto Inicio"
+    Private Const CONST_MEN_1 = CONST_DESCRIPTOR_FORMULARIO & "-Salir aplicación"
+    Private Const CONST_MEN_2 = CONST_DESCRIPTOR_FORMULARIO & "-Auto Inicio"
 
     Private _blnCierraVentana As Boolean
     Private _strAperturaAutomaticaFichero As String
@@ -58,10 +58,10 @@ Public Class frmMDIPrincipal
 
         ssBarraEstado.ImageList = modDeclaracionesPlataforma.gclsImagenes.proListaImagenes16
 
-        Me.Text = "Simulation of Genetic Drift"
+        Me.Text = CONST_PLATAFORMA001
         MyBase.WindowState = FormWindowState.Maximized
 
-        mnuAyuAcercaDe.Text = "Acerca &de Simulation of Genetic Drift..."
+        mnuAyuAcercaDe.Text = "Acerca &de " & CONST_PLATAFORMA001 & "..."
 
 
         Dim intIndice As Short
@@ -227,7 +227,7 @@ Public Class frmMDIPrincipal
                 Case enuTipoDocumentoPlantilla.gDocumentoDatos
                     If Not blnEncuentraFicheroBase(gfrmNuevosDocumentos.proNombreArchivo) Then
                         frmHijoDatos = New frmHijoDatos(gfrmNuevosDocumentos.proNombreArchivo, gfrmNuevosDocumentos.proUbicacion,
-                                                        12, False, clsError)
+                                                        enuTipoFichero.gF1Book, False, clsError)
                         If Not clsError.proHayErrores Then
                             frmHijoDatos.MdiParent = Me
                             Call frmHijoDatos.Show()
@@ -309,9 +309,9 @@ Public Class frmMDIPrincipal
             ' The type comes from the last four characters.
             strExtensionTipo = strFichero.Substring(strFichero.Length - 4, 4).ToUpper
             If strExtensionTipo = ".VTS" Then
-                intTipoEjecucion = 12
+                intTipoEjecucion = enuTipoFichero.gF1Book
             ElseIf strExtensionTipo = ".XLS" Then
-                intTipoEjecucion = 11
+                intTipoEjecucion = enuTipoFichero.gXLS97
             End If
 
             strNombreFicheroBase = strFichero.Substring(strFichero.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
@@ -365,7 +365,7 @@ Public Class frmMDIPrincipal
     Public Sub subLeeConfiguracion(ByRef clsError As clsError)
         ' A missing INI file returns with no error, so the designer defaults and current fields
         ' stay as they are.
-        Dim strFicheroIni As String = gstrDirectorioDatos & "\" & "V4.0-Genetica.ini"
+        Dim strFicheroIni As String = gstrDirectorioDatos & "\" & CONST_CONFIGURACION_NOMBRE_FICHERO
 
         Try
             If Not IO.File.Exists(strFicheroIni) Then
@@ -373,7 +373,7 @@ Public Class frmMDIPrincipal
             End If
 
             ' A version mismatch is recorded as an error, but reading continues.
-            If fntLeeParametroFicheroINI("General", "versión", strFicheroIni) <> "Versión 1.0" Then
+            If fntLeeParametroFicheroINI("General", "versión", strFicheroIni) <> CONST_CONFIGURACION_VERSION Then
                 Call clsError.subAnadeMensaje("El fichero de definición no es válido")
             End If
 
@@ -401,7 +401,7 @@ Public Class frmMDIPrincipal
 
     Public Sub subGuardaConfiguracion()
         ' Se guarda la marca siempre, y el resto de claves sólo si está marcada
-        Dim strFicheroIni As String = gstrDirectorioDatos & "\" & "V4.0-Genetica.ini"
+        Dim strFicheroIni As String = gstrDirectorioDatos & "\" & CONST_CONFIGURACION_NOMBRE_FICHERO
 
         Try
             subEscribeParametroFicheroINI("General", "Guarda Configuración", mnuArcGuardaConfiguracion.Checked.ToString, strFicheroIni)
@@ -409,7 +409,7 @@ Public Class frmMDIPrincipal
                 Exit Sub
             End If
 
-            subEscribeParametroFicheroINI("General", "versión", "Versión 1.0", strFicheroIni)
+            subEscribeParametroFicheroINI("General", "versión", CONST_CONFIGURACION_VERSION, strFicheroIni)
             subEscribeParametroFicheroINI("General", "Nivel Log", CInt(_enuConfiguracionNivelLog).ToString, strFicheroIni)
             subEscribeParametroFicheroINI("General", "Apertura Automática Activa", mnuArcAperturaAutomatica.Checked.ToString, strFicheroIni)
             subEscribeParametroFicheroINI("General", "Apertura Automática Fichero", _strAperturaAutomaticaFichero, strFicheroIni)

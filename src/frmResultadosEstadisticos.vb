@@ -26,7 +26,7 @@ Public Class frmResultadosEstadisticos
     Public Sub New(ByVal enuTipo As clsCalculosEstadisticos.enuResultadosEstadisticos, ByVal strPlantilla As String, ByRef clsError As V15_LibClasesVB.clsError)
         ' The template is loaded from the Plantillas folder under gstrDirectorioInicial. The same
         ' clsError is passed to the base constructor and to the setup routine.
-        MyBase.New(strPlantilla, gstrDirectorioInicial & "\Plantillas", 11, True, clsError)
+        MyBase.New(strPlantilla, gstrDirectorioInicial & CONST_DIRECTORIO_PLANTILLAS, enuTipoFichero.gXLS97, True, clsError)
         ' The layout setup runs before InitializeComponent. Here InitializeComponent only creates
         ' the components container, so it does not undo any of these settings. The setup relies on
         ' the base constructor having already created AxF1Book and mnuHerramientas.
