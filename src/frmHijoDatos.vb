@@ -211,20 +211,20 @@ Public Class frmHijoDatos
         Dim intInicioFila As Integer
         Dim intFinFila As Integer
         Dim dblMedia As Double
-        Dim dblSesgo As Double
-        Dim dblCurtosis As Double
+        Dim dblMediana As Double
         Dim dblVarianza As Double
         Dim dblDesviacionTipica As Double
-        Dim dblError As Double
-        Dim dblMediana As Double
-        Dim dblCuartilI As Double
-        Dim dblCuartilIII As Double
+        Dim dblCuasiVarianza As Double
+        Dim dblCuasiDesviacionTipica As Double
+        Dim dblCoeficienteVariacion As Double
+        Dim dblCoeficienteSimetria As Double
+        Dim dblCoeficienteApuntamiento As Double
         Dim frmResultados As frmResultadosEstadisticos
 
         ' The calculation routines are treated as succeeding when they return False. Results are
         ' built only then, and any messages are shown below.
-        If udtCalculos.blnParametrosEstadisticosBasicos(Me, intNumeroElementos, dblMedia, dblSesgo, dblCurtosis, dblVarianza, _
-            dblDesviacionTipica, dblError, dblMediana, dblCuartilI, dblCuartilIII, udtError) = False Then
+        If udtCalculos.blnParametrosEstadisticosBasicos(Me, intNumeroElementos, dblMedia, dblMediana, dblVarianza, dblDesviacionTipica, _
+            dblCuasiVarianza, dblCuasiDesviacionTipica, dblCoeficienteVariacion, dblCoeficienteSimetria, dblCoeficienteApuntamiento, udtError) = False Then
             frmResultados = New frmResultadosEstadisticos(clsCalculosEstadisticos.enuResultadosEstadisticos.gParametrosEstadisticosBasicos, _
                 "ParametrosEstadisticosBasicos", udtError)
             subInformacionSeleccion1ColumnasDatos(intColumna, intInicioFila, intFinFila)
@@ -236,14 +236,14 @@ Public Class frmHijoDatos
 
             frmResultados.subFijaDato(2, 3, 3, intNumeroElementos)
             frmResultados.subFijaDato(2, 3, 4, dblMedia)
-            frmResultados.subFijaDato(2, 3, 5, dblSesgo)
-            frmResultados.subFijaDato(2, 3, 6, dblCurtosis)
-            frmResultados.subFijaDato(2, 3, 7, dblVarianza)
-            frmResultados.subFijaDato(2, 3, 8, dblDesviacionTipica)
-            frmResultados.subFijaDato(2, 3, 9, dblError)
-            frmResultados.subFijaDato(2, 3, 10, dblMediana)
-            frmResultados.subFijaDato(2, 3, 11, dblCuartilI)
-            frmResultados.subFijaDato(2, 3, 12, dblCuartilIII)
+            frmResultados.subFijaDato(2, 3, 5, dblMediana)
+            frmResultados.subFijaDato(2, 3, 6, dblVarianza)
+            frmResultados.subFijaDato(2, 3, 7, dblDesviacionTipica)
+            frmResultados.subFijaDato(2, 3, 8, dblCuasiVarianza)
+            frmResultados.subFijaDato(2, 3, 9, dblCuasiDesviacionTipica)
+            frmResultados.subFijaDato(2, 3, 10, dblCoeficienteVariacion)
+            frmResultados.subFijaDato(2, 3, 11, dblCoeficienteSimetria)
+            frmResultados.subFijaDato(2, 3, 12, dblCoeficienteApuntamiento)
 
             If udtError.proHayErrores = False Then
                 frmResultados.MdiParent = Me.MdiParent
@@ -272,19 +272,19 @@ Public Class frmHijoDatos
         Dim intColumna As Integer
         Dim intInicioFila As Integer
         Dim intFinFila As Integer
-        Dim intNumeroIntervalosT As Integer
+        Dim intNumeroDatos As Integer
         Dim udtCota As UInt32
-        Dim strLimiteInferior As String
+        Dim strFrecuencias As String
         Dim strNumeroIntervalos As String
-        Dim udtLimIntegralInferior() As String
-        Dim udtLimInteralSuperior() As String
+        Dim udtIntervalos() As String
+        Dim udtFrecuencias() As String
         Dim frmResultados As frmResultadosEstadisticos
         Dim frmHijo As frmHijoGraficosEstaticos
         Dim udtFormulario As frmError
         Dim udtSeparador(0) As Char
 
         'Introducción del numero de intervalos
-        strLimiteInferior = ""
+        strFrecuencias = ""
         ' The box proposes 6. An empty reply, which is also what Cancel returns, adds an error.
         intNumeroIntervalos = 6
         strNumeroIntervalos = InputBox("Número de Intervalos", "Histograma", "6")
@@ -299,25 +299,25 @@ Public Class frmHijoDatos
 
         ' And evaluates both operands, so blnHistogramas still runs after an interval count was
         ' rejected. The error flag on the left still keeps the result block from running.
-        If udtError.proHayErrores = False And udtCalculos.blnHistogramas(Me, intNumeroIntervalosT, _
-            intNumeroIntervalos, strNumeroIntervalos, strLimiteInferior, udtError) = False Then
+        If udtError.proHayErrores = False And udtCalculos.blnHistogramas(Me, intNumeroDatos, _
+            intNumeroIntervalos, strNumeroIntervalos, strFrecuencias, udtError) = False Then
             frmResultados = New frmResultadosEstadisticos(clsCalculosEstadisticos.enuResultadosEstadisticos.gHistogramas, _
                 "Histogramas", udtError)
             udtSeparador(0) = "~"c
             ' blnHistogramas returns two "~"-separated lists through strNumeroIntervalos and
-            ' strLimiteInferior. Each list must hold at least intNumeroIntervalos items, or the
+            ' strFrecuencias. Each list must hold at least intNumeroIntervalos items, or the
             ' indexing below throws.
-            udtLimIntegralInferior = strNumeroIntervalos.Split(udtSeparador)
+            udtIntervalos = strNumeroIntervalos.Split(udtSeparador)
             udtSeparador(0) = "~"c
-            udtLimInteralSuperior = strLimiteInferior.Split(udtSeparador)
+            udtFrecuencias = strFrecuencias.Split(udtSeparador)
             subInformacionSeleccion1ColumnasDatos(intColumna, intInicioFila, intFinFila)
-            ' intNumeroIntervalosT, returned by blnHistogramas, is the number of data values
+            ' intNumeroDatos, returned by blnHistogramas, is the number of data values
             ' copied to sheet 1.
-            For intContador = 0 To intNumeroIntervalosT - 1
+            For intContador = 0 To intNumeroDatos - 1
                 frmResultados.subFijaDato(1, 2, 4 + intContador, AxF1Book.NumberRC(intInicioFila + intContador, intColumna))
             Next
             frmResultados.subFijaDato(2, 4, 3, intNumeroIntervalos)
-            frmResultados.subFijaDato(2, 4, 4, intNumeroIntervalosT)
+            frmResultados.subFijaDato(2, 4, 4, intNumeroDatos)
             frmResultados.AxF1Book.Sheet = 2
             For intContador = 0 To intNumeroIntervalos - 1
                 frmResultados.AxF1Book.SetActiveCell(7 + intContador, 2)
@@ -327,10 +327,10 @@ Public Class frmHijoDatos
                 frmResultados.subFijaDato(2, 2, 7 + intContador, intContador)
                 frmResultados.AxF1Book.SetActiveCell(7 + intContador, 3)
                 frmResultados.AxF1Book.SetBorder(-1, 0, 0, 0, 1, 1, udtCota, udtCota, udtCota, udtCota, udtCota)
-                frmResultados.subFijaDato(2, 3, 7 + intContador, udtLimIntegralInferior(intContador))
+                frmResultados.subFijaDato(2, 3, 7 + intContador, udtIntervalos(intContador))
                 frmResultados.AxF1Book.SetActiveCell(7 + intContador, 4)
                 frmResultados.AxF1Book.SetBorder(-1, 0, 0, 0, 1, 1, udtCota, udtCota, udtCota, udtCota, udtCota)
-                frmResultados.subFijaDato(2, 4, 7 + intContador, udtLimInteralSuperior(intContador))
+                frmResultados.subFijaDato(2, 4, 7 + intContador, udtFrecuencias(intContador))
             Next
 
             ' The window name ends in the two-digit counter, as in "Histogramas07". The counter
@@ -347,7 +347,7 @@ Public Class frmHijoDatos
             For intContador = 0 To intNumeroIntervalos - 1
                 ' The Y value of each bar is the matching item from the second list, converted
                 ' with CInt, which rounds to the nearest integer.
-                frmHijo.proPaginaGraficos.proGrafico(0).subTrazoPintaValorEstatico(udtError, 0, intContador, CInt(udtLimInteralSuperior(intContador)))
+                frmHijo.proPaginaGraficos.proGrafico(0).subTrazoPintaValorEstatico(udtError, 0, intContador, CInt(udtFrecuencias(intContador)))
             Next
             If udtError.proHayErrores = False Then
                 ' Each trace is sorted by X before the axes are sized from the data.
@@ -390,8 +390,8 @@ Public Class frmHijoDatos
         Dim dblPendiente As Double
         Dim dblCorte As Double
         Dim dblCoeficienteCorrelacion As Double
-        Dim dblMediaMuestral As Double
-        Dim dblVarianzaMuestral As Double
+        Dim dblMediaX As Double
+        Dim dblMediaY As Double
         Dim intContador As Integer
         Dim dblMuestrasCuantil() As Double
         Dim dblMuestras() As Double
@@ -408,22 +408,19 @@ Public Class frmHijoDatos
             udtFormulario = New frmError
             udtFormulario.enuMuestraError(CONST_ERR_7, udtError)
         Else
-            ' The row arguments are passed in swapped order, so here intFinFila receives the first
-            ' row of the selection and intInicioFila the last. The element count below and the
-            ' copy loop starting at intFinFila both depend on this swap. Rows 5 to 14 give 14 - 5
-            ' + 1 = 10 elements.
-            subInformacionSeleccion1ColumnasDatos(intColumna, intFinFila, intInicioFila)
-            intNumeroElementos = intInicioFila - intFinFila + 1
+            ' Rows 5 to 14 give 14 - 5 + 1 = 10 elements.
+            subInformacionSeleccion1ColumnasDatos(intColumna, intInicioFila, intFinFila)
+            intNumeroElementos = intFinFila - intInicioFila + 1
             ' The arrays are sized to the element count before blnCuantil receives them, and they
             ' are shrunk again after use.
             ReDim dblMuestras(intNumeroElementos - 1)
             ReDim dblMuestrasCuantil(intNumeroElementos - 1)
-            If udtCalculos.blnCuantil(Me, intNumeroElementos, dblMediaMuestral, dblVarianzaMuestral, _
+            If udtCalculos.blnCuantil(Me, intNumeroElementos, dblMediaX, dblMediaY, _
                 dblPendiente, dblCorte, dblMuestras, dblMuestrasCuantil, dblCoeficienteCorrelacion, udtError) = False Then
                 frmResultados = New frmResultadosEstadisticos(clsCalculosEstadisticos.enuResultadosEstadisticos.gDiagramaCuantil, _
                     "DiagramaCuantil", udtError)
                 For intContador = 0 To intNumeroElementos - 1
-                    frmResultados.subFijaDato(1, 2, 4 + intContador, AxF1Book.NumberRC(intFinFila + intContador, intColumna))
+                    frmResultados.subFijaDato(1, 2, 4 + intContador, AxF1Book.NumberRC(intInicioFila + intContador, intColumna))
                 Next
                 frmResultados.subFijaDato(2, 3, 4, dblPendiente)
                 frmResultados.subFijaDato(2, 3, 5, dblCorte)
@@ -495,20 +492,20 @@ Public Class frmHijoDatos
         Dim intInicioFilaDatosSecundario As Integer
         Dim intFinFilaDatosSecundario As Integer
         Dim intNumeroElementos As Integer
-        Dim dblMedia As Double
+        Dim dblValorMinimoX As Double
+        Dim dblMediaX As Double
+        Dim dblMediaY As Double
         Dim dblPendiente As Double
         Dim dblCorte As Double
-        Dim dblCoeficiente As Double
-        Dim dblVariable As Double
-        Dim dblT0 As Double
-        Dim dblValor1 As Double
-        Dim dblValor2 As Double
+        Dim dblVarianzaResidual As Double
+        Dim dblCoeficienteCorrelacion As Double
+        Dim dblValorMaximoX As Double
         Dim intContador As Integer
         Dim frmResultados As frmResultadosEstadisticos
         Dim frmHijo As frmHijoGraficosEstaticos
         Dim udtFormulario As frmError
 
-        If udtCalculos.blnRegresionLinealSimple(Me, intNumeroElementos, dblMedia, dblValor2, dblPendiente, dblCorte, dblCoeficiente, dblVariable, dblT0, dblValor1, udtError) = False Then
+        If udtCalculos.blnRegresionLinealSimple(Me, intNumeroElementos, dblValorMinimoX, dblValorMaximoX, dblMediaX, dblMediaY, dblPendiente, dblCorte, dblVarianzaResidual, dblCoeficienteCorrelacion, udtError) = False Then
             frmResultados = New frmResultadosEstadisticos(clsCalculosEstadisticos.enuResultadosEstadisticos.gRegresionLinealSimple, "RegresionLinealSimple", udtError)
             ' The two series come either from one two-column block that shares rows, or from
             ' separate one-column ranges.
@@ -517,15 +514,15 @@ Public Class frmHijoDatos
                 frmResultados.subFijaDato(1, 3, 4 + intContador, AxF1Book.NumberRC(intInicioFilaDatosPrimario + intContador, intColumnaDatosPrimario))
                 frmResultados.subFijaDato(1, 4, 4 + intContador, AxF1Book.NumberRC(intInicioFilaDatosSecundario + intContador, intColumnaDatosSecundario))
             Next
-            frmResultados.subFijaDato(2, 3, 4, dblPendiente)
-            frmResultados.subFijaDato(2, 3, 5, dblCorte)
-            frmResultados.subFijaDato(2, 3, 6, dblCoeficiente)
-            frmResultados.subFijaDato(2, 3, 7, dblVariable)
-            ' The equation text and the line drawn below both use dblCoeficiente as slope and
-            ' dblVariable as intercept, so change them together.
-            frmResultados.subFijaDato(2, 4, 6, "y=" & dblCoeficiente.ToString("F5") & "*x + " & dblVariable.ToString("F5"))
-            frmResultados.subFijaDato(2, 3, 8, dblT0)
-            frmResultados.subFijaDato(2, 3, 9, dblValor1)
+            frmResultados.subFijaDato(2, 3, 4, dblMediaX)
+            frmResultados.subFijaDato(2, 3, 5, dblMediaY)
+            frmResultados.subFijaDato(2, 3, 6, dblPendiente)
+            frmResultados.subFijaDato(2, 3, 7, dblCorte)
+            ' The equation text and the line drawn below both use dblPendiente as slope and
+            ' dblCorte as intercept, so change them together.
+            frmResultados.subFijaDato(2, 4, 6, "y=" & dblPendiente.ToString("F5") & "*x + " & dblCorte.ToString("F5"))
+            frmResultados.subFijaDato(2, 3, 8, dblVarianzaResidual)
+            frmResultados.subFijaDato(2, 3, 9, dblCoeficienteCorrelacion)
 
             frmHijo = New frmHijoGraficosEstaticos("Regresión Lineal Simple" & gintContadorVentana.ToString("00"), gstrDirectorioInicial, udtError, 1, frmHijoGraficosEstaticos.enuDistribucionGraficos.gAnchura)
             'Añadimos los parámetros del trazo y la escala
@@ -538,14 +535,13 @@ Public Class frmHijoDatos
             frmHijo.proPaginaGraficos.proGrafico(0).proEjeTitulo(clsGrafico.enuGrupoEjes.gX, 0) = "Valores X"
             frmHijo.proPaginaGraficos.proGrafico(0).proEjeTitulo(clsGrafico.enuGrupoEjes.gY, 0) = "Valores Y"
             For intContador = 0 To intNumeroElementos - 1
-                ' Declared Double despite the prefix, so cell values are not rounded.
-                Dim intX, intY As Double
+                Dim dblX, dblY As Double
 
-                intX = AxF1Book.NumberRC(intInicioFilaDatosPrimario + intContador, intColumnaDatosPrimario)
-                intY = AxF1Book.NumberRC(intInicioFilaDatosSecundario + intContador, intColumnaDatosSecundario)
+                dblX = AxF1Book.NumberRC(intInicioFilaDatosPrimario + intContador, intColumnaDatosPrimario)
+                dblY = AxF1Book.NumberRC(intInicioFilaDatosSecundario + intContador, intColumnaDatosSecundario)
 
-                frmHijo.proPaginaGraficos.proGrafico(0).subTrazoPintaValorEstatico(udtError, 0, intX, intY)
-                frmHijo.proPaginaGraficos.proGrafico(0).subTrazoPintaValorEstatico(udtError, 1, intX, dblCoeficiente * intX + dblVariable)
+                frmHijo.proPaginaGraficos.proGrafico(0).subTrazoPintaValorEstatico(udtError, 0, dblX, dblY)
+                frmHijo.proPaginaGraficos.proGrafico(0).subTrazoPintaValorEstatico(udtError, 1, dblX, dblPendiente * dblX + dblCorte)
             Next
             If udtError.proHayErrores = False Then
                 For intContador = 0 To frmHijo.proPaginaGraficos.proGrafico(0).proTrazoNumero - 1
@@ -583,7 +579,7 @@ Public Class frmHijoDatos
         Dim intFinFila As Integer
         Dim intNumeroElementos As Integer
         Dim dblEstadistica As Double
-        Dim dblMediaMuestral As Double
+        Dim dblDesviacionTipica As Double
         Dim dblValorTablaDistribucion As Double
         Dim intContador As Integer
         Dim frmResultados As frmResultadosEstadisticos
@@ -591,7 +587,7 @@ Public Class frmHijoDatos
 
         ' 0.05 is the significance level. The verdict texts below state 5% and must change with
         ' it.
-        If udtCalculos.blnContrasteGrubbs(Me, intNumeroElementos, 0.05, dblEstadistica, dblValorTablaDistribucion, dblMediaMuestral, udtError) = False Then
+        If udtCalculos.blnContrasteGrubbs(Me, intNumeroElementos, 0.05, dblEstadistica, dblValorTablaDistribucion, dblDesviacionTipica, udtError) = False Then
             subInformacionSeleccion1ColumnasDatos(intColumna, intInicioFila, intFinFila)
             frmResultados = New frmResultadosEstadisticos(clsCalculosEstadisticos.enuResultadosEstadisticos.gContrasteGrubbs, _
                 "ContrasteGrubbs", udtError)
@@ -633,7 +629,7 @@ Public Class frmHijoDatos
         Dim dblT0 As Double
         Dim dblT As Double
         Dim dblMediaMuestral As Double
-        Dim dblVarianzaMuestral As Double
+        Dim dblDesviacionTipica As Double
         Dim intContador As Integer
         Dim frmResultados As frmResultadosEstadisticos
         Dim udtFormulario As frmError
@@ -651,7 +647,7 @@ Public Class frmHijoDatos
         ' This call is not gated on the input check. When the input was rejected, dblMediaObjetivo
         ' stays at 0, and the error flag then stops the results window from being shown.
         If udtCalculos.blnContrasteMedia(Me, intNumeroElementos, 0.05, dblMediaObjetivo, dblT0, dblT, dblMediaMuestral, _
-            dblVarianzaMuestral, udtError) = False Then
+            dblDesviacionTipica, udtError) = False Then
             subInformacionSeleccion1ColumnasDatos(intColumna, intInicioFila, intFinFila)
             frmResultados = New frmResultadosEstadisticos(clsCalculosEstadisticos.enuResultadosEstadisticos.gContrasteMedia, _
                 "ContrasteMedia", udtError)
@@ -659,7 +655,7 @@ Public Class frmHijoDatos
                 frmResultados.subFijaDato(1, 2, 4 + intContador, AxF1Book.NumberRC(intInicioFila + intContador, intColumna))
             Next
             frmResultados.subFijaDato(2, 3, 3, dblMediaMuestral.ToString("F5"))
-            frmResultados.subFijaDato(2, 3, 4, dblVarianzaMuestral.ToString("F5"))
+            frmResultados.subFijaDato(2, 3, 4, dblDesviacionTipica.ToString("F5"))
             frmResultados.subFijaDato(2, 3, 5, dblT0.ToString("F5"))
             ' This is a two-sided test: the absolute value of t0 is compared with the critical
             ' value.
@@ -798,19 +794,19 @@ Public Class frmHijoDatos
     Private Sub mnuDisenoUnifactorial_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDisenoUnifactorial.Click
         Dim udtCalculos As New clsCalculosEstadisticos
         Dim udtError As New clsError
-        Dim dblMediaMuestralGlobal() As Double = {}
+        Dim dblMediasSeries() As Double = {}
         Dim intContador As Integer
         Dim intContador2 As Integer
         Dim udtSerieDatos() As udtSerieDatos = {}
+        Dim dblVarianzaResidual As Double
         Dim dblEstadistica As Double
-        Dim dblValorTablaDistribucion As Double
         Dim dblIntervaloAceptacion1 As Double
         Dim dblIntervaloAceptacion2 As Double
         Dim frmResultados As frmResultadosEstadisticos
         Dim udtFormulario As frmError
 
-        If udtCalculos.blnDisenoUnifactorial(Me, 0.05, udtSerieDatos, dblMediaMuestralGlobal, dblEstadistica, _
-            dblValorTablaDistribucion, dblIntervaloAceptacion1, dblIntervaloAceptacion2, udtError) = False Then
+        If udtCalculos.blnDisenoUnifactorial(Me, 0.05, udtSerieDatos, dblMediasSeries, dblVarianzaResidual, _
+            dblEstadistica, dblIntervaloAceptacion1, dblIntervaloAceptacion2, udtError) = False Then
             frmResultados = New frmResultadosEstadisticos(clsCalculosEstadisticos.enuResultadosEstadisticos.gDisenoUnifactorial, _
                 "DiseñoUnifactorial", udtError)
             ' Each series takes its own column on sheet 1, starting at column 2, with its label in
@@ -830,11 +826,11 @@ Public Class frmHijoDatos
             ' rows 4 to 6 and the means fill rows 8 to 10.
             For intContador2 = intContador To udtSerieDatos.Length - 1 + intContador
                 frmResultados.subFijaDato(2, 2, 5 + intContador2, "Media nivel " & (intContador2 + 1 - intContador).ToString & ":")
-                frmResultados.subFijaDato(2, 3, 5 + intContador2, dblMediaMuestralGlobal(intContador2 - intContador).ToString("F5"))
+                frmResultados.subFijaDato(2, 3, 5 + intContador2, dblMediasSeries(intContador2 - intContador).ToString("F5"))
             Next
-            frmResultados.subFijaDato(2, 5, 3, dblEstadistica.ToString("F5"))
-            frmResultados.subFijaDato(2, 5, 4, dblValorTablaDistribucion.ToString("F5"))
-            If dblValorTablaDistribucion >= dblIntervaloAceptacion1 And dblValorTablaDistribucion <= dblIntervaloAceptacion2 Then
+            frmResultados.subFijaDato(2, 5, 3, dblVarianzaResidual.ToString("F5"))
+            frmResultados.subFijaDato(2, 5, 4, dblEstadistica.ToString("F5"))
+            If dblEstadistica >= dblIntervaloAceptacion1 And dblEstadistica <= dblIntervaloAceptacion2 Then
                 frmResultados.subFijaDato(2, 4, 6, "Se acepta H0 al nivel del 5%")
             Else
                 frmResultados.subFijaDato(2, 4, 6, "Se rechaza H0 al nivel del 5%")
@@ -849,7 +845,7 @@ Public Class frmHijoDatos
                 frmResultados.Focus()
             End If
         End If
-        dblMediaMuestralGlobal = {}
+        dblMediasSeries = {}
         If udtError.proHayErrores = True Then
             udtFormulario = New frmError
             udtFormulario.enuMuestraError(CONST_ERR_12, udtError)
@@ -862,8 +858,8 @@ Public Class frmHijoDatos
         Dim udtError As New clsError
         Dim dblEstadistica1 As Double = 0
         Dim dblEstadistica2 As Double = 0
-        Dim dblMedias_Filas() As Double = {}
-        Dim dblMedias_Columnas() As Double = {}
+        Dim dblCoeficientesA() As Double = {}
+        Dim dblCoeficientesB() As Double = {}
         Dim dblCuadradoMedioError As Double
         Dim intContador As Integer
         Dim intContador2 As Integer
@@ -875,7 +871,7 @@ Public Class frmHijoDatos
         Dim frmResultados As frmResultadosEstadisticos
         Dim udtFormulario As frmError
 
-        If udtCalculos.blnDisenoBifactorialSinReplicas(Me, 0.05, udtSerieDatos, dblMedias_Filas, dblMedias_Columnas, dblCuadradoMedioError, _
+        If udtCalculos.blnDisenoBifactorialSinReplicas(Me, 0.05, udtSerieDatos, dblCoeficientesA, dblCoeficientesB, dblCuadradoMedioError, _
             dblEstadistica1, dblIntervaloAceptacion1, dblIntervaloAceptacion2, dblEstadistica2, dblIntervaloAceptacion3, _
             dblIntervaloAceptacion4, udtError) = False Then
             frmResultados = New frmResultadosEstadisticos(clsCalculosEstadisticos.enuResultadosEstadisticos.gDisenoBifactorialSinReplicas, _
@@ -890,7 +886,7 @@ Public Class frmHijoDatos
             Next
             For intContador = 0 To udtSerieDatos(0).intNumeroDatos - 1
                 frmResultados.subFijaDato(2, 2, 4 + intContador, "a " & (intContador + 1).ToString & ":")
-                frmResultados.subFijaDato(2, 3, 4 + intContador, dblMedias_Filas(intContador).ToString("F5"))
+                frmResultados.subFijaDato(2, 3, 4 + intContador, dblCoeficientesA(intContador).ToString("F5"))
             Next
             ' After the loop intContador equals the number of rows, and adding one leaves a blank
             ' row before the column means. With four rows the row means fill rows 4 to 7 and the
@@ -898,7 +894,7 @@ Public Class frmHijoDatos
             intContador = intContador + 1
             For intContador2 = intContador To udtSerieDatos.Length + intContador - 1
                 frmResultados.subFijaDato(2, 2, 4 + intContador2, "b " & (intContador2 - intContador + 1).ToString & ":")
-                frmResultados.subFijaDato(2, 3, 4 + intContador2, dblMedias_Columnas(intContador2 - intContador).ToString("F5"))
+                frmResultados.subFijaDato(2, 3, 4 + intContador2, dblCoeficientesB(intContador2 - intContador).ToString("F5"))
             Next
             frmResultados.subFijaDato(2, 5, 3, dblCuadradoMedioError.ToString("F5"))
             ' The second value is the square root of the mean square error.
@@ -916,8 +912,8 @@ Public Class frmHijoDatos
             Else
                 frmResultados.subFijaDato(2, 4, 17, "Se rechaza H0 al nivel del 5%")
             End If
-            dblMedias_Filas = {}
-            dblMedias_Columnas = {}
+            dblCoeficientesA = {}
+            dblCoeficientesB = {}
             udtSerieDatos = {}
             If udtError.proHayErrores = False Then
                 frmResultados.MdiParent = Me.MdiParent
@@ -928,8 +924,8 @@ Public Class frmHijoDatos
                 frmResultados.Focus()
             End If
         End If
-        dblMedias_Filas = {}
-        dblMedias_Columnas = {}
+        dblCoeficientesA = {}
+        dblCoeficientesB = {}
         udtSerieDatos = {}
         If udtError.proHayErrores = True Then
             udtFormulario = New frmError

@@ -195,9 +195,9 @@ Public Class frmHijoGeneticaDrift
     End Sub
     Private Sub subEjecucionEjecuta()
         Dim dblPO As Double
-        Dim lngN As Double
+        Dim dblN As Double
         Dim dblM As Double
-        Dim lngIT As Double
+        Dim dblIT As Double
 
         'Valida la entrada en edición antes del cálculo: la barra de herramientas no toma el foco.
         Me.cntPo.Focus()
@@ -215,12 +215,12 @@ Public Class frmHijoGeneticaDrift
         ' resets it to 1.
         Call Me.subEjecucionTestaEntrada(Me.cntJJ, Me.cntit.proCajaTexto, 1)
         dblPO = Me.cntPo.proCajaTexto
-        lngN = Me.cntn.proCajaTexto
+        dblN = Me.cntn.proCajaTexto
         dblM = Me.cntm.proCajaTexto
-        lngIT = Me.cntit.proCajaTexto
+        dblIT = Me.cntit.proCajaTexto
         ' The report below reads JFO, IFO, JF1, IF1, FA, PFA, FB and PFB, so it must follow this
         ' call.
-        Call subGenRealizaCalculos(dblPO, lngN, dblM, lngIT)
+        Call subGenRealizaCalculos(dblPO, dblN, dblM, dblIT)
 
         'Visualiza datos existentes hasta el momento.
 
@@ -496,7 +496,7 @@ Public Class frmHijoGeneticaDrift
 #End Region
 
 #Region "Formulario: Control de la Ventana."
-    Private Sub frmHijoTexto_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+    Private Sub frmHijoGeneticaDrift_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         'Comprueba si hay que guardar los cambios antes de cerrar.
 
         'Declaraciones.
@@ -542,7 +542,7 @@ Public Class frmHijoGeneticaDrift
     ''' Requires the form to be an MDI child of frmMDIPrincipal, because the Enter, Leave and
     ''' Closing handlers all cast MdiParent to it.
     ''' </summary>
-    Private Sub frmHijoTexto_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
+    Private Sub frmHijoGeneticaDrift_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
         'La ventana recibe el foco.
         'Suprime la acción si la ventana está cerrándose.
         If Not Me._blnCierraVentana Then
@@ -563,7 +563,7 @@ Public Class frmHijoGeneticaDrift
     ''' <summary>
     ''' Only the toolbar of the child that has focus stays visible, and Enter shows it again.
     ''' </summary>
-    Private Sub frmHijoTexto_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
+    Private Sub frmHijoGeneticaDrift_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Leave, Me.Deactivate
         'La ventana pierde el foco.
 
         'Oculta la Barra de Herramientas de la barra de Estado.

@@ -492,7 +492,7 @@ Public Class frmHijoGraficosEstaticos
     ''' this form. Later entries only make it visible. The form must be an MDI child of
     ''' frmMDIPrincipal, or the cast fails.
     ''' </summary>
-    Private Sub frmHijoTexto_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
+    Private Sub frmHijoGraficosEstaticos_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         ' Skipped while closing, so a focus change during teardown does not put back a toolbar
         ' that is being disposed.
         If Not Me._blnCierraVentana Then
@@ -506,17 +506,17 @@ Public Class frmHijoGraficosEstaticos
                 CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls(CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(Me.tsBarraHerramientas)).Visible = True
             End If
         End If
-    End Sub 'frmHijoTexto_Enter
+    End Sub 'frmHijoGraficosEstaticos_Enter
 
     ''' <summary>
     ''' Hidden, not removed, so each child's toolbar stays in the parent panel and only the active
     ''' child's toolbar shows.
     ''' </summary>
-    Private Sub frmHijoTexto_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Leave, MyBase.Deactivate
+    Private Sub frmHijoGraficosEstaticos_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Leave, MyBase.Deactivate
         If CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(Me.tsBarraHerramientas) <> -1 Then
             CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls(CType(Me.MdiParent, frmMDIPrincipal).tscPrincipal.ContentPanel.Controls.IndexOf(Me.tsBarraHerramientas)).Visible = False
         End If
-    End Sub 'frmHijoTexto_Leave
+    End Sub 'frmHijoGraficosEstaticos_Leave
 
 #Region "Propiedades"
     ''' <summary>

@@ -289,10 +289,10 @@ Public Class frmHijoTexto
 #Region "Printing"
 
     Private Sub prnImprimirDocumento_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles prnImprimirDocumento.PrintPage
-        Dim lngCaracteresQueRepresenta As Integer
+        Dim intCaracteresQueRepresenta As Integer
         ' Static keeps the character offset across PrintPage calls for the same job. It must
         ' return to 0 at the end, or the next print or preview would start mid-text.
-        Static intLineas As Integer
+        Static intCaracteresImpresos As Integer
         Dim intLineasPorPagina As Integer
         Dim intAltoLinea As Integer
         Dim intAltoPagina As Integer
@@ -311,7 +311,7 @@ Public Class frmHijoTexto
         'Obtengo los parámetros adecuados de para imprimir
         fmtFormatoCadenas = New System.Drawing.StringFormat(System.Drawing.StringFormatFlags.LineLimit)
 
-        Dim declara As Integer
+        Dim intAuxiliar As Integer
 
         With Me.prnImprimirDocumento.DefaultPageSettings
             ' Usable area is paper minus margins, in hundredths of an inch. Example: 850 wide with
@@ -326,9 +326,9 @@ Public Class frmHijoTexto
         ' PaperSize gives portrait dimensions, so in landscape the usable height and width are
         ' swapped.
         If Me.prnImprimirDocumento.DefaultPageSettings.Landscape = True Then
-            declara = intAltoPagina
+            intAuxiliar = intAltoPagina
             intAltoPagina = intAnchoLinea
-            intAnchoLinea = declara
+            intAnchoLinea = intAuxiliar
         End If
 
         '  rectanguloTexto
@@ -337,19 +337,19 @@ Public Class frmHijoTexto
         ' Mid is 1-based, so the offset of characters already printed plus one resumes right after
         ' the last page. LineLimit makes MeasureString count only whole lines, so a line cut at
         ' the bottom is reprinted whole on the next page.
-        e.Graphics.MeasureString(Microsoft.VisualBasic.Mid(_strTextoImpreso, intLineas + 1), fntFuenteLetra, New System.Drawing.SizeF(intAnchoLinea, intAltoPagina), fmtFormatoCadenas, lngCaracteresQueRepresenta, intAltoLinea)
-        e.Graphics.DrawString(Microsoft.VisualBasic.Mid(_strTextoImpreso, intLineas + 1), fntFuenteLetra, System.Drawing.Brushes.Black, rectanguloTexto, fmtFormatoCadenas)
-        intLineas += lngCaracteresQueRepresenta 'Incremento el número de caracteres impresos
+        e.Graphics.MeasureString(Microsoft.VisualBasic.Mid(_strTextoImpreso, intCaracteresImpresos + 1), fntFuenteLetra, New System.Drawing.SizeF(intAnchoLinea, intAltoPagina), fmtFormatoCadenas, intCaracteresQueRepresenta, intAltoLinea)
+        e.Graphics.DrawString(Microsoft.VisualBasic.Mid(_strTextoImpreso, intCaracteresImpresos + 1), fntFuenteLetra, System.Drawing.Brushes.Black, rectanguloTexto, fmtFormatoCadenas)
+        intCaracteresImpresos += intCaracteresQueRepresenta 'Incremento el número de caracteres impresos
         ' With empty text nothing is measured, the offset stays 0 and a single blank page is
         ' produced.
-        If intLineas < _strTextoImpreso.Length Then
+        If intCaracteresImpresos < _strTextoImpreso.Length Then
             ' Si no se han impreso todas las líneas debe haber más páginas y se imprimen...
             e.HasMorePages = True
         Else
             ' Si se han impreso todas las líneas, no hay más páginas que imprimir...
             e.HasMorePages = False
             ' Reset for the next job, since the Static value outlives this print.
-            intLineas = 0
+            intCaracteresImpresos = 0
         End If
         fntFuenteLetra.Dispose()
         fmtFormatoCadenas.Dispose()
