@@ -93,7 +93,7 @@ CalculoFrecuencias:
 
     Public Sub Xfrec()
 
-        Dim I, J, J2, K, L As Short
+        Dim I, J, K, L As Short
         Dim X As Double
 
         'VALORES INICIALES DE LAS FRECUENCIAS
@@ -106,10 +106,9 @@ CalculoFrecuencias:
             K = K + 1
             L = K
             For J = 1 To m
-                J2 = CShort(I - 1)
                 ' This overwrites the global Po, so after the run Po holds the last sampled
                 ' frequency, not the starting value.
-                Po = FREC(J2, J)
+                Po = FREC(I - 1, J)
 
                 ' 0 and 1 are absorbing: a line that reaches either value keeps it in every later
                 ' generation.

@@ -207,18 +207,16 @@ Public Class clsCalculosEstadisticos
         '-Octavo parámetro, se ha de dejar a cero cuando el cálculo a realizar es acumulativo.
         'Cuando no es acumulativo se dejan los bits 8,9,10 y 11 a uno.
         Dim Resultados As udtResuldadoCalculos
-        Dim nagFail_2nd As Double
         'Al ser dos parámetros en forma probabilistica y por lo tanto redundantes, se debe de dejar el segundo
         'de ellos restado de la unidad
         Resultados = salcdfnor(dblTipoCalculo, dblProbabilidad, 1.0 - dblProbabilidad, x, dblMedia, dblDesviacion, _
                                0.0, 0.0)
 
         'Se controlan los error que se puedan producir, mediante el parámetro "status"
-        nagFail_2nd = Resultados.STATUS
         ' Only STATUS values -1, 1, 2 and 3 add a message, and any other value adds nothing.
         ' Resultados is returned in every case, so a caller detects failure through clsError, not
         ' through the result.
-        Select Case nagFail_2nd
+        Select Case Resultados.STATUS
             Case -1
                 clsError.subAnadeMensaje(CONST_ERR_1 & _
                 "Parámetro fuera de rango")
@@ -261,16 +259,14 @@ Public Class clsCalculosEstadisticos
         '-Séptimo parámetro, se ha de dejar a cero cuando el cálculo a realizar es acumulativo.
         'Cuando no es acumulativo se dejan los bits 8,9,10 y 11 a uno.
         Dim Resultados As udtResuldadoCalculos
-        Dim nagFail_2nd As Double
         'Al ser dos parámetros en forma probabilistica y por lo tanto redundantes, se debe de dejar el segundo
         'de ellos restado de la unidad
         Resultados = salcdfpoi(dblTipoCalculo, dblProbabilidad, 1.0 - dblProbabilidad, dblArgumento, dblMedia, _
                                0.0, 0.0)
 
         'Se controlan los error que se puedan producir, mediante el parámetro "status"
-        nagFail_2nd = Resultados.STATUS
         ' Same STATUS mapping as in udtDistribucionNormal, with the CONST_ERR_2 prefix.
-        Select Case nagFail_2nd
+        Select Case Resultados.STATUS
             Case -1
                 clsError.subAnadeMensaje(CONST_ERR_2 & _
                 "Parámetro fuera de rango")
@@ -320,16 +316,14 @@ Public Class clsCalculosEstadisticos
         '-Séptimo parámetro, se ha de dejar a cero cuando el cálculo a realizar es acumulativo.
         'Cuando no es acumulativo se dejan los bits 8,9,10 y 11 a uno.
         Dim Resultados As udtResuldadoCalculos
-        Dim nagFail_2nd As Double
         'Al ser dos parámetros en forma probabilistica y por lo tanto redundantes, se debe de dejar el segundo
         'de ellos restado de la unidad
         Resultados = salcdft(dblTipoCalculo, dblProbabilidad, 1.0 - dblProbabilidad, dblArgumento, dblGradosLibertad, _
                                0.0, 0.0)
 
         'Se controlan los error que se puedan producir, mediante el parámetro "status"
-        nagFail_2nd = Resultados.STATUS
         ' Same STATUS mapping as in udtDistribucionNormal, with the CONST_ERR_3 prefix.
-        Select Case nagFail_2nd
+        Select Case Resultados.STATUS
             Case -1
                 clsError.subAnadeMensaje(CONST_ERR_3 & _
                 "Parámetro fuera de rango")
@@ -1037,7 +1031,6 @@ Public Class clsCalculosEstadisticos
 
         'Se calcula el valor crítico
         'Necesito calcular la t de Student
-        resDatos = New udtResuldadoCalculos
         clsCalculos = New clsCalculosEstadisticos
         resDatos = clsCalculos.udtDistribuciontStudent(2, dblAlfa / (2 * intNumeroDatos), _
                                                        0, intNumeroDatos - 2, clsError)
@@ -1134,7 +1127,6 @@ Public Class clsCalculosEstadisticos
 
         'Se calcula el valor tabular
         'Necesito calcular la t de Student
-        resDatos = New udtResuldadoCalculos
         clsCalculos = New clsCalculosEstadisticos
         resDatos = clsCalculos.udtDistribuciontStudent(2, 1 - dblAlfa / 2, _
                                                        0, intNumeroDatos - 1, clsError)
@@ -1240,7 +1232,6 @@ Public Class clsCalculosEstadisticos
 
         'Se calcula el valor crítico
         'Necesito calcular la t de Student
-        resDatos = New udtResuldadoCalculos
         clsCalculos = New clsCalculosEstadisticos
         resDatos = clsCalculos.udtDistribuciontStudent(2, 1 - dblAlfa / 2, _
                                                        0, intNumeroDatosX + intNumeroDatosY - 2, clsError)
@@ -1342,7 +1333,6 @@ Public Class clsCalculosEstadisticos
 
         'Se calcula el valor crítico
         'Necesito calcular la F
-        resDatos = New udtResuldadoCalculos
         clsCalculos = New clsCalculosEstadisticos
         ' resDatos is overwritten by the second call, so the first F is copied out before it.
         resDatos = clsCalculos.udtDistribucionFSnedecor(2, dblAlfa / 2, _
@@ -1472,7 +1462,6 @@ Public Class clsCalculosEstadisticos
 
         'Se calcula el valor crítico
         'Necesito calcular la F
-        resDatos = New udtResuldadoCalculos
         clsCalculos = New clsCalculosEstadisticos
         ' The lower and upper quantiles are taken at alfa/2 and 1 - alfa/2 with k - 1 numerator
         ' degrees of freedom, and resDatos is overwritten between the two calls.
@@ -1614,7 +1603,6 @@ Public Class clsCalculosEstadisticos
         ' A = J·Σα² / ((I - 1)·residual variance).
         dblA = intNumeroSeriesDatos * (1 / ((dblI - 1) * dblVarianzaResidual)) * dblA
         'Se pasa a calcular los valores críticos
-        resDatos = New udtResuldadoCalculos
         clsCalculos = New clsCalculosEstadisticos
         ' The factor A quantiles are taken at alfa/2 and 1 - alfa/2, with I - 1 and (I - 1)(J - 1)
         ' degrees of freedom.

@@ -46,7 +46,7 @@ Public Class frmBusquedaHijoTexto
         Call Me.Hide()
     End Sub
 
-    Private Sub frmBusquedaReeplazoTexto_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmBusquedaHijoTexto_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         ' The form is only hidden unless the application is exiting, so the same instance and its
         ' combo history are reused.
         e.Cancel = Not gblnSalidaAplicacion
@@ -90,20 +90,18 @@ Public Class frmBusquedaHijoTexto
     Private Function blnRealizaBusqueda(ByVal frmFormularioTexto As frmHijoTexto) As Boolean
         Dim enuOpciones As RichTextBoxFinds
         Dim udtParametros As udtParametrosBusqueda
-        Dim udtParametrosCopia As udtParametrosBusqueda
         subAnadeValorCombo(cboBuscar)
         udtParametros = frmFormularioTexto.proDatosBusqueda
         ' Find Next reuses the options saved on the editor window, not the current checkboxes.
         If _enuTipoVentana = enuInvocaBusqueda.BuscaSiguiente Then
-            udtParametrosCopia = frmFormularioTexto.proDatosBusqueda
-            enuOpciones = udtParametrosCopia.udtOpcionesBusqueda
+            enuOpciones = udtParametros.udtOpcionesBusqueda
         Else
             enuOpciones = enuOpcionesBusqueda()
         End If
         Do
             ' Find searches from the saved position (at most the end of a text that has since been
             ' shortened) to the end of the text and returns -1 when there is no further match.
-            udtParametros.lngUltimaPosicion = frmFormularioTexto.rtfTexto.Find(Me.cboBuscar.Text.ToString, Math.Min(udtParametros.lngUltimaPosicion, frmFormularioTexto.rtfTexto.TextLength), frmFormularioTexto.rtfTexto.TextLength, enuOpciones)
+            udtParametros.lngUltimaPosicion = frmFormularioTexto.rtfTexto.Find(Me.cboBuscar.Text, Math.Min(udtParametros.lngUltimaPosicion, frmFormularioTexto.rtfTexto.TextLength), frmFormularioTexto.rtfTexto.TextLength, enuOpciones)
             If udtParametros.lngUltimaPosicion = -1 Then
                 'no hay más coincidencias; con esta ventana (TopMost) como dueña, la pregunta sale delante
                 If MessageBox.Show(Me, "No hay más coincidencias, ¿desea iniciar la búsqueda?", "Atención", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.OK Then
