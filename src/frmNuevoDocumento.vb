@@ -209,7 +209,7 @@ Public Class frmNuevoDocumento
         End If
     End Sub
 
-    Private Sub frmNuevoDocumento_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
+    Private Sub frmNuevoDocumento_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
         ' This runs each time the dialog is shown, not on the return from the dialogs this form
         ' opens, and the name is reset to "Documento" plus the counter, for example "Documento3".
         If Me.Visible Then txtNombreFichero.Text = "Documento" & gintContadorDocumento.ToString

@@ -166,38 +166,36 @@ Public Module modDeclaracionesPlataforma
     Public Sub gsubPlantillasCargaDatos(ByRef clsError As clsError)
 
         'Asignación de las variables de las plantillas
-        Dim strVariable As String
         Dim I As Short
-        Dim v() As String
-        Dim w() As String
+        Dim arrstrEntradas() As String
+        Dim arrstrCampos() As String
 
         ' The template arrays are Nothing until this runs, so it must come before any code that
         ' reads gudtPlantillas or gudtPlantillasGrupo.
-        strVariable = CONST_NUEVO_GRUPOS
-        v = strVariable.Split(CChar(";"))  'Obtención del número de elementos disponibles
+        arrstrEntradas = CONST_NUEVO_GRUPOS.Split(";"c)  'Obtención del número de elementos disponibles
 
         ' ReDim without Preserve replaces the array, so calling this again reloads the entries
         ' rather than adding to them.
-        ReDim gudtPlantillasGrupo(v.Length - 1)
-        For I = 0 To v.Length - 1
-            w = v(I).Split(CChar("~"))
+        ReDim gudtPlantillasGrupo(arrstrEntradas.Length - 1)
+        For I = 0 To arrstrEntradas.Length - 1
+            arrstrCampos = arrstrEntradas(I).Split("~"c)
 
-            gudtPlantillasGrupo(I).strNombre = w(0)
+            gudtPlantillasGrupo(I).strNombre = arrstrCampos(0)
 
         Next
 
-        strVariable = CONST_NUEVO_PLANTILLAS
-        v = strVariable.Split(CChar(";"))  'Obtención del número de elementos disponibles
+        arrstrEntradas = CONST_NUEVO_PLANTILLAS.Split(";"c)  'Obtención del número de elementos disponibles
         ' Every template entry needs all four fields. Fewer fields raise IndexOutOfRangeException
-        ' at w(1) to w(3), and non-numeric group or flag text raises InvalidCastException.
-        ReDim gudtPlantillas(v.Length - 1)
-        For I = 0 To v.Length - 1
-            w = v(I).Split(CChar("~"))
+        ' at arrstrCampos(1) to arrstrCampos(3), and non-numeric group or flag text raises
+        ' InvalidCastException.
+        ReDim gudtPlantillas(arrstrEntradas.Length - 1)
+        For I = 0 To arrstrEntradas.Length - 1
+            arrstrCampos = arrstrEntradas(I).Split("~"c)
 
-            gudtPlantillas(I).strNombre = w(0)
-            gudtPlantillas(I).strIcono = w(1)
-            gudtPlantillas(I).shtGrupo = CShort(w(2))
-            gudtPlantillas(I).blnNecesitaFichero = CBool(w(3))
+            gudtPlantillas(I).strNombre = arrstrCampos(0)
+            gudtPlantillas(I).strIcono = arrstrCampos(1)
+            gudtPlantillas(I).shtGrupo = CShort(arrstrCampos(2))
+            gudtPlantillas(I).blnNecesitaFichero = CBool(arrstrCampos(3))
         Next
 
     End Sub
